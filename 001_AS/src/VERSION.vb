@@ -13,6 +13,10 @@ Public Class VERSION
                 ' untouched.
                 If MessageBox.Show("Ha instalado una versión más reciente y es necesario actualizar la base de datos." & vbNewLine & vbNewLine & "Antes de continuar debe cerrar todas las intancias en ejecución del Sistema en esta PC o en la red." & vbNewLine & vbNewLine & "Continua?", "ATENCION", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then End
 
+                If oVERSION.SELECT_VERSION < 1000 Then
+                    oVERSION1000.ACTUALIZAR(cnn)
+                End If
+
                 If oVERSION.SELECT_VERSION < 1001 Then
                     oVERSION1001.ACTUALIZAR(cnn)
                 End If

@@ -35,15 +35,15 @@ Public Class frmBuscarComprobantes1
     End Sub
 
     Private Sub txtNumero_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtNumero.KeyPress
-        KeyPressed(e, mTIPOS.KeyPressedEnum.Enteros)
+        KeyPressed(e, mTIPOS.KeyPressedEnum.NUMEROS_ENTEROS_SIN_DECIMALES)
     End Sub
 
     Private Sub txtNumero_documento_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtNumero_documento.KeyPress
-        KeyPressed(e, mTIPOS.KeyPressedEnum.Enteros)
+        KeyPressed(e, mTIPOS.KeyPressedEnum.NUMEROS_ENTEROS_SIN_DECIMALES)
     End Sub
 
     Private Sub txtCodigo_rubro_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtCodigo_rubro.KeyPress
-        KeyPressed(e, mTIPOS.KeyPressedEnum.Numeros)
+        KeyPressed(e, mTIPOS.KeyPressedEnum.NUMEROS_ENTEROS_SIN_DECIMALES)
     End Sub
 
 
@@ -95,12 +95,12 @@ Public Class frmBuscarComprobantes1
 
         If txtNumero.Text <> "" Then
             ' The text already passed Int32.TryParse above, so only a number goes into the SQL.
-            SQL_WHERE += " AND COMPROBANTES.NUMERO2 = " & txtNumero.Text
+            SQL_WHERE += " AND COMPROBANTES.NUMERO = " & txtNumero.Text
         End If
 
         If SQL_WHERE <> "" Then
             ' Drops the leading " AND " (5 characters) of the first condition, so " AND
-            ' COMPROBANTES.NUMERO2 = 7" becomes "COMPROBANTES.NUMERO2 = 7".
+            ' COMPROBANTES.NUMERO = 7" becomes "COMPROBANTES.NUMERO = 7".
             SQL_WHERE = SQL_WHERE.Substring(5)
         Else
             SQL_WHERE = CONST_WHERE_NULO
@@ -126,11 +126,11 @@ Public Class frmBuscarComprobantes1
 
 
     Private Sub txtFecha_desde_KeyPress1(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtFecha_desde.KeyPress
-        KeyPressed(e, mTIPOS.KeyPressedEnum.Enteros)
+        KeyPressed(e, mTIPOS.KeyPressedEnum.NUMEROS_ENTEROS_SIN_DECIMALES)
     End Sub
 
     Private Sub txtFecha_hasta_KeyPress1(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtFecha_hasta.KeyPress
-        KeyPressed(e, mTIPOS.KeyPressedEnum.Enteros)
+        KeyPressed(e, mTIPOS.KeyPressedEnum.NUMEROS_ENTEROS_SIN_DECIMALES)
     End Sub
 
     Private Sub frmBuscar_compras_factura1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -141,6 +141,6 @@ Public Class frmBuscarComprobantes1
     End Sub
 
     Private Sub txtNombre_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtNombre.KeyPress
-        KeyPressed(e, mTIPOS.KeyPressedEnum.Todos)
+        KeyPressed(e, mTIPOS.KeyPressedEnum.Otros)
     End Sub
 End Class

@@ -5,7 +5,7 @@ Public Class frmMovimientos_informe_ayudas_por_persona
         txtNumero.SelectAll()
     End Sub
     Private Sub txtNumero_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtNumero.KeyPress
-        KeyPressed(e, mTIPOS.KeyPressedEnum.SoloEnteros_NumerosNaturales)
+        KeyPressed(e, mTIPOS.KeyPressedEnum.NUMEROS_ENTEROS_SIN_DECIMALES)
     End Sub
     Private Sub txtNumero_LostFocus(sender As Object, e As EventArgs) Handles txtNumero.LostFocus
         Dim Nro As Integer

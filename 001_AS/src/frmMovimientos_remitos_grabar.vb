@@ -92,15 +92,15 @@ Public Class frmMovimientos_remitos_grabar
     End Sub
 
     Private Sub txtFecha_pago_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtFecha.KeyPress
-        KeyPressed(e, KeyPressedEnum.FECHA)
+        KeyPressed(e, KeyPressedEnum.Otros)
     End Sub
 
     Private Sub txtObservaciones_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtObservaciones.KeyPress
-        KeyPressed(e, KeyPressedEnum.NOMBRE)
+        KeyPressed(e, KeyPressedEnum.Otros)
     End Sub
 
     Private Sub txtTipo_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtCodigo_rubro.KeyPress
-        KeyPressed(e, KeyPressedEnum.NUMEROS_ENTEROS)
+        KeyPressed(e, KeyPressedEnum.NUMEROS_ENTEROS_SIN_DECIMALES)
     End Sub
 
     Private Sub cmdGrabar_Click(sender As Object, e As EventArgs) Handles cmdGrabar.Click
@@ -180,10 +180,10 @@ Public Class frmMovimientos_remitos_grabar
     End Sub
 
     Private Sub txtDescripcion_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtDescripcion.KeyPress
-        KeyPressed(e, KeyPressedEnum.NOMBRE)
+        KeyPressed(e, KeyPressedEnum.Otros)
     End Sub
 
     Private Sub txtNumero_persona_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtNumero_persona.KeyPress
-        KeyPressed(e, KeyPressedEnum.FECHA)
+        KeyPressed(e, KeyPressedEnum.Otros)
     End Sub
 End Class

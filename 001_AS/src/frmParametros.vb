@@ -12,7 +12,7 @@ Public Class frmParametros
     
     Private Sub txtNombre_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtNombre.KeyPress
 
-        KeyPressed(e, KeyPressedEnum.NombrePersonas)
+        KeyPressed(e, KeyPressedEnum.Otros)
 
     End Sub
     
@@ -52,7 +52,7 @@ Public Class frmParametros
     
     Private Sub frmParametros_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        txtNombre.Text = oPARAMETROS.SELECT_NOMBRE_LOCALIDAD()
+        txtNombre.Text = oPARAMETROS.SELECT_NOMBRE_MUNICIPIO()
         txtDireccion_municipio1.Text = oPARAMETROS.SELECT_DIRECCION_MUNICIPIO1()
         txtDireccion_municipio2.Text = oPARAMETROS.SELECT_DIRECCION_MUNICIPIO2()
     End Sub

@@ -135,23 +135,23 @@ Public Class frmPersonas_grabar
     End Sub
 
     Private Sub txtApellido_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtApellido.KeyPress
-        KeyPressed(e, KeyPressedEnum.amplio)
+        KeyPressed(e, KeyPressedEnum.Otros)
     End Sub
 
     Private Sub txtNombre_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNombre.KeyPress
-        KeyPressed(e, KeyPressedEnum.amplio)
+        KeyPressed(e, KeyPressedEnum.Otros)
     End Sub
 
     Private Sub txtNumero_documento_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNumero_documento.KeyPress
-        KeyPressed(e, KeyPressedEnum.numerico)
+        KeyPressed(e, KeyPressedEnum.NUMEROS_ENTEROS_SIN_DECIMALES)
     End Sub
 
     Private Sub txtObservaciones_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtObservaciones.KeyPress
-        KeyPressed(e, KeyPressedEnum.amplio)
+        KeyPressed(e, KeyPressedEnum.Otros)
     End Sub
 
     Private Sub txtTipo_documento_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTipo_documento.KeyPress
-        KeyPressed(e, KeyPressedEnum.numerico)
+        KeyPressed(e, KeyPressedEnum.NUMEROS_ENTEROS_SIN_DECIMALES)
     End Sub
 
     Private Sub cmdCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click
@@ -277,7 +277,7 @@ Public Class frmPersonas_grabar
     End Sub
 
     Private Sub txtNacimiento_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNacimiento.KeyPress
-        KeyPressed(e, KeyPressedEnum.numerico)
+        KeyPressed(e, KeyPressedEnum.NUMEROS_ENTEROS_SIN_DECIMALES)
     End Sub
 
     Private Sub txtNacionalidad_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNacionalidad.GotFocus
@@ -285,7 +285,7 @@ Public Class frmPersonas_grabar
     End Sub
 
     Private Sub txtNacionalidad_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNacionalidad.KeyPress
-        KeyPressed(e, KeyPressedEnum.amplio)
+        KeyPressed(e, KeyPressedEnum.Otros)
     End Sub
 
     Private Sub CargaNacionaldiades()
@@ -314,10 +314,10 @@ Public Class frmPersonas_grabar
     End Sub
 
     Private Sub txtNumero_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNumero.KeyPress
-        KeyPressed(e, KeyPressedEnum.numerico)
+        KeyPressed(e, KeyPressedEnum.NUMEROS_ENTEROS_SIN_DECIMALES)
     End Sub
 
     Private Sub txtDireccion_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDireccion.KeyPress
-        KeyPressed(e, KeyPressedEnum.amplio)
+        KeyPressed(e, KeyPressedEnum.Otros)
     End Sub
 End Class

@@ -73,6 +73,8 @@ Public Module mTIPOS
         Dec
         Entero
         Mayusculas
+        NUMEROS_ENTEROS_DECIMALES = Dec
+        NUMEROS_ENTEROS_SIN_DECIMALES = Entero
     End Enum
 #End Region
 End Module
