@@ -83,7 +83,7 @@ Public Class frmMovimientos_remitos
                 Using cnx As New SqlConnection(CADENA_CONEXION_SQLSERVER(Integer.MinValue))
                     cnx.Open()
                     Dim tx As SqlTransaction = cnx.BeginTransaction
-                    Call UPDATE(tx,
+                    Call ObreNex.oCOMPROBANTES.UPDATE(tx,
                                 idRegistro,
                                 Integer.Parse(.txtNumero.Text),
                                 DateTime.Parse(.txtFecha.Text),

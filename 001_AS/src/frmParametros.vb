@@ -1,7 +1,7 @@
 Imports ObreNex
 Imports System.Windows.Forms
 Imports System.Data.SqlClient
-Imports Melrilia_SeguridadSQL
+Imports Melrilia_Seguridad_SQLServer
 
 Public Class frmParametros
 

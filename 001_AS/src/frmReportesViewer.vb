@@ -1,0 +1,5 @@
+''' <summary>
+''' Shows the report the caller puts in crv.ReportSource.
+''' </summary>
+Public Class frmReportesViewer
+End Class
