@@ -14,7 +14,7 @@ Public Class frmHabilitacionLicenciaUso
     Private Sub cmdCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click
 
         cancelado = True
-        Me.Hide()
+        Me.Close()
 
     End Sub
     Private Sub cmdRemoto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRemoto.Click
@@ -27,7 +27,7 @@ Public Class frmHabilitacionLicenciaUso
         End With
         If Not xcancelar Then
             cancelado = False
-            Me.Hide()
+            Me.Close()
         End If
     End Sub
 End Class

@@ -41,14 +41,13 @@ Public Class frmArchivos_rubros_grabar
         End If
 
         CANCELADO = False
-        ' Ends the dialog without disposing it, so the caller can still read the fields and
-        ' CANCELADO. Hide alone would leave the caller's windows disabled under Mono.
-        DialogResult = DialogResult.OK
+        ' A modal form is not disposed on Close, so the caller can still read the fields and CANCELADO.
+        Close()
     End Sub
 
     Private Sub cmdCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click
         CANCELADO = True
-        Hide()
+        Close()
     End Sub
 
     Private Sub txtCodigo_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtCodigo.KeyPress

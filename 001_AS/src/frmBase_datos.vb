@@ -1,7 +1,7 @@
 Public Class frmBase_datos
     ''' <summary>
     ''' Stays True unless the chosen dialog (buscar or crear) completes; the caller reads it after
-    ''' the form is hidden.
+    ''' the form is closed.
     ''' </summary>
     Public cancelado As Boolean = True
 
@@ -11,8 +11,8 @@ Public Class frmBase_datos
             cancelado = .cancelado
             .Dispose()
         End With
-        ' Ends this dialog without disposing it, so Main can still read cancelado.
-        If Not cancelado Then DialogResult = DialogResult.OK
+        ' A modal form is not disposed on Close, so Main can still read cancelado.
+        If Not cancelado Then Close()
     End Sub
 
     Private Sub cmdCrear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCrear.Click
@@ -21,11 +21,11 @@ Public Class frmBase_datos
             cancelado = .cancelado
             .Dispose()
         End With
-        If Not cancelado Then DialogResult = DialogResult.OK
+        If Not cancelado Then Close()
     End Sub
 
     Private Sub cmdCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click
         cancelado = True
-        Hide()
+        Close()
     End Sub
 End Class

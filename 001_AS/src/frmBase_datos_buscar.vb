@@ -45,12 +45,13 @@ Public Class frmBase_datos_buscar
 
         MessageBox.Show("La ubicación de la base de datos ha sido establecida.", "ATENCION", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         Me.cancelado = False
-        ' Hide rather than Close, so the caller can still read cancelado.
-        Me.Hide()
+        ' Closed, not hidden: a modal form is not disposed on Close, so the caller can still read
+        ' cancelado, and Mono re-enables the caller's windows only when a dialog closes.
+        Me.Close()
     End Sub
 
     Private Sub cmdCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click
         Me.cancelado = True
-        Me.Hide()
+        Me.Close()
     End Sub
 End Class

@@ -4,7 +4,7 @@ Imports ObreNex
 Public Class frmBase_datos_crear
 
     ''' <summary>
-    ''' Stays True unless every step below succeeds; the caller reads it after the form is hidden.
+    ''' Stays True unless every step below succeeds; the caller reads it after the form is closed.
     ''' </summary>
     Public cancelado As Boolean = True
     Private Sub frmEmpresas_base_datos_buscar_folder_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -126,15 +126,16 @@ Public Class frmBase_datos_crear
 
         cancelado = False
 
-        ' Hidden rather than closed, so the caller can still read cancelado.
-        Hide()
+        ' Closed, not hidden: a modal form is not disposed on Close, so the caller can still read
+        ' cancelado, and Mono re-enables the caller's windows only when a dialog closes.
+        Close()
 
     End Sub
 
     Private Sub cmdCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click
         cancelado = True
 
-        Hide()
+        Close()
     End Sub
 
     Private Sub cmdBuscarFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBuscarFolder.Click

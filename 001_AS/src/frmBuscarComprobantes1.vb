@@ -107,8 +107,8 @@ Public Class frmBuscarComprobantes1
         End If
 
         CANCELADO = False
-        ' Hide instead of Close, so the caller can still read CANCELADO and SQL_WHERE.
-        Me.Hide()
+        ' A modal form is not disposed on Close, so the caller can still read CANCELADO and SQL_WHERE.
+        Me.Close()
     End Sub
 
     Private Sub cmdBuscarProveedor_Click(sender As Object, e As EventArgs) Handles cmdBuscarProveedor.Click
@@ -121,7 +121,7 @@ Public Class frmBuscarComprobantes1
 
     Private Sub cmdCancelar_Click(sender As System.Object, e As System.EventArgs) Handles cmdCancelar.Click
         Me.CANCELADO = True
-        Me.Hide()
+        Me.Close()
     End Sub
 
 

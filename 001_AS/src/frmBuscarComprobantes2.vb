@@ -9,12 +9,12 @@ Public Class frmBuscarComprobantes2
         End If
         CANCELADO = False
         REGISTRO = CInt(dg.CurrentRow.Cells("dgcRegistro").Value)
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub cmdCancelar_Click(sender As System.Object, e As System.EventArgs) Handles cmdCancelar.Click
         CANCELADO = True
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub frmBuscar_compras_factura2_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

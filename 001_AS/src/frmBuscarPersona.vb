@@ -59,13 +59,13 @@ Public Class frmBuscarPersona
             ' column breaks the selection.
             NUMERO = Convert.ToInt32(dg.CurrentRow.Cells("dgcNumero").Value)
             ' The caller reads CANCELADO and NUMERO after the dialog returns.
-            Me.Hide()
+            Me.Close()
         End If
     End Sub
 
     Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         CANCELADO = True
-        Me.Hide()
+        Me.Close()
     End Sub
 
     ''' <summary>

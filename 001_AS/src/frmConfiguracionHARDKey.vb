@@ -75,7 +75,7 @@ Public Class frmConfiguracionHARDKey
         ' The button's DialogResult of Cancel also ends ShowDialog, and the instance stays alive
         ' for the caller to read cancelado.
         cancelado = True
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub cmdChequear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdChequear.Click

@@ -24,13 +24,13 @@ Public Class frmErrorHARDKey
 
     Private Sub cmdReintentar_Click(sender As Object, e As EventArgs) Handles cmdReintentar.Click
         Me.cancelado = False
-        ' Hiding ends ShowDialog, and the caller reads cancelado before disposing the form.
-        Me.Hide()
+        ' Closing ends ShowDialog, and the caller reads cancelado before disposing the form.
+        Me.Close()
     End Sub
 
     Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         Me.cancelado = True
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub cmdConfigurar_Click(sender As Object, e As EventArgs) Handles cmdConfigurar.Click

@@ -25,12 +25,11 @@ Public Class frmHabilitacionLicenciausoRemota
 
         MessageBox.Show("La licencia de uso vence el " & Format(fecha_vencimiento, "dd/MM/yyyy") & ".", "ATENCION", MessageBoxButtons.OK, MessageBoxIcon.Information)
         cancelado = False
-        ' Ends the dialog without disposing it; Hide alone would leave the caller disabled under Mono.
-        DialogResult = DialogResult.OK
+        Close()
     End Sub
 
     Private Sub cmdCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click
         cancelado = True
-        Me.Hide()
+        Me.Close()
     End Sub
 End Class

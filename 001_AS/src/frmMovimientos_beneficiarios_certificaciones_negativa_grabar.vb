@@ -44,13 +44,13 @@ Public Class frmMovimientos_beneficiarios_certificaciones_negativa_grabar
         End If
 
         CANCELADO = False
-        ' Ends the dialog without disposing it, so the caller can still read the entered values and
-        ' CANCELADO. Hide alone would leave the caller's windows disabled under Mono.
-        DialogResult = DialogResult.OK
+        ' A modal form is not disposed on Close, so the caller can still read the entered values and
+        ' CANCELADO.
+        Close()
     End Sub
 
     Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         CANCELADO = True
-        Hide()
+        Close()
     End Sub
 End Class

@@ -138,8 +138,9 @@ Public Class frmMovimientos_remitos_grabar
         End If
 
         CANCELADO = False
-        ' Hidden rather than closed so the caller can still read the entered values and CANCELADO.
-        Hide()
+        ' A modal form is not disposed on Close, so the caller can still read the entered values and
+        ' CANCELADO.
+        Close()
     End Sub
 
     Private Sub txtObservaciones_LostFocus(sender As Object, e As EventArgs) Handles txtObservaciones.LostFocus
@@ -148,7 +149,7 @@ Public Class frmMovimientos_remitos_grabar
 
     Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         CANCELADO = True
-        Hide()
+        Close()
     End Sub
 
     Private Sub cmdBuscarPersona_Click(sender As Object, e As EventArgs) Handles cmdBuscarPersona.Click

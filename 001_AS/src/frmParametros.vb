@@ -38,15 +38,16 @@ Public Class frmParametros
         MessageBox.Show("El registro ha sido grabado.", "ATENCION", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         CANCELADO = False
-        ' Hidden, not closed, so the caller can still read CANCELADO after ShowDialog returns.
-        Me.Hide()
+        ' A modal form is not disposed on Close, so the caller can still read CANCELADO after
+        ' ShowDialog returns.
+        Me.Close()
 
 
     End Sub
 
     Private Sub cmdCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click
         CANCELADO = True
-        Me.Hide()
+        Me.Close()
     End Sub
 
     

@@ -157,8 +157,8 @@ Public Class frmPersonas_grabar
     Private Sub cmdCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click
         CANCELADO = True
 
-        ' Hide keeps the instance alive for the caller. CANCELADO = True means nothing was saved.
-        Call Me.Hide()
+        ' Close keeps the modal instance alive for the caller. CANCELADO = True means nothing was saved.
+        Call Me.Close()
     End Sub
 
     Private Sub cmdGrabar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdGrabar.Click
@@ -268,8 +268,8 @@ Public Class frmPersonas_grabar
         ''Indica que el formulario no ha sido cancelado
         CANCELADO = False
 
-        ''Oculta el formulario
-        Me.Hide()
+        ''Cierra el formulario
+        Me.Close()
     End Sub
 
     Private Sub txtNacimiento_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNacimiento.GotFocus
