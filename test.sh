@@ -12,7 +12,7 @@ pantalla=$!
 trap 'kill $servidor $pantalla 2>/dev/null; rm -rf "$datos"' EXIT
 sleep 2
 set +e
-DISPLAY=:97 MONO_IOMAP=all mono "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
+DISPLAY=:97 MONO_IOMAP=all mono tests/bin/Debug/net48/xunit.console.exe \
     tests/bin/Debug/net48/AS.Tests.dll -noshadow -parallel none | tee "$datos/pruebas.log"
 resultado=${PIPESTATUS[0]}
 set -e
