@@ -12,6 +12,9 @@ Public Class Base
     Public Shared Sub Preparar()
         If lista Then Return
         lista = True
+        ' The office's own regional settings: dates are typed day first.
+        Globalization.CultureInfo.DefaultThreadCurrentCulture = New Globalization.CultureInfo("es-AR")
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.DefaultThreadCurrentCulture
         mDATOS.PATH_ARCHIVOS_DE_PROGRAMA = Application.StartupPath
         oConfiguracionLocal.Inicio()
         If Not mDATA_BASE.EXISTE_DATABASE(SERVIDOR, INSTANCIA, LOGIN, "", mDATOS.NOMBRE_BASE_DATOS) Then Crear(IO.Path.Combine(IO.Path.GetTempPath(), "as-pruebas"), Ui.Mensaje(DialogResult.Yes), Ui.Mensaje())

@@ -83,9 +83,10 @@ Public Class frmPersonas_grabar
 
                     txtNumero.Text = aDataReader.Item("NUMERO").ToString
 
-                    ' SelectedValue is matched against the TIPO column set as ValueMember. A value
-                    ' with no matching row leaves the combo without a selection.
-                    txtTipo_documento.SelectedValue = CInt(aDataReader.Item("tipo_documento"))
+                    ' SelectedValue is matched against the TIPO column set as ValueMember, a SMALLINT,
+                    ' so the value is a Short: Mono's combo matches the type too. A value with no
+                    ' matching row leaves the combo without a selection.
+                    txtTipo_documento.SelectedValue = CShort(aDataReader.Item("tipo_documento"))
                     txtNumero_documento.Text = aDataReader.Item("numero_documento").ToString
                     txtApellido.Text = aDataReader.Item("apellido").ToString
                     txtNombre.Text = aDataReader.Item("nombre").ToString
