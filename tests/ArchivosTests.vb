@@ -7,7 +7,7 @@ Public Class ArchivosTests
     Sub Parametros_muestra_el_nombre_guardado_y_lo_actualiza()
         Base.Escalar("DELETE FROM PARAMETROS")
         Base.Escalar("INSERT INTO PARAMETROS (NOMBRE_MUNICIPIO, DIRECCION_MUNICIPIO1, DIRECCION_MUNICIPIO2) VALUES ('Villa Anterior', 'Calle 1', 'Provincia')")
-        Dim mostrado As String = ""
+        Dim mostrado As String = "", habilitado As Boolean
         Using menu As New frmMenu
             Ui.Con(Sub() menu.ShowDialog(),
                    Ui.Ventana(Of frmMenu)(Sub(f) f.ParametrosToolStripMenuItem.PerformClick()),
@@ -17,9 +17,13 @@ Public Class ArchivosTests
                                                     f.cmdAceptar.PerformClick()
                                                 End Sub),
                    Ui.Mensaje(),
-                   Ui.Ventana(Of frmMenu)(Sub(f) f.Close()))
+                   Ui.Ventana(Of frmMenu)(Sub(f)
+                                              habilitado = f.Enabled
+                                              f.Close()
+                                          End Sub))
         End Using
         Assert.Equal("Villa Anterior", mostrado)
+        Assert.True(habilitado, "El menú queda deshabilitado tras el diálogo.")
         Assert.Equal("Villa Nueva", oPARAMETROS.SELECT_NOMBRE_MUNICIPIO())
         Assert.Equal("Calle 1", oPARAMETROS.SELECT_DIRECCION_MUNICIPIO1())
         Assert.Equal(1, CInt(Base.Escalar("SELECT COUNT(*) FROM PARAMETROS")))

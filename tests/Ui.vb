@@ -39,6 +39,7 @@ Public Class Ui
                                    ' A window nobody answers within 20 seconds is closed, so a test fails instead of hanging.
                                    Mensajes.Add("SIN RESPUESTA: " & arriba.Text & " " & Texto(arriba))
                                    inicio = Date.Now
+                                   arriba.Enabled = True
                                    arriba.Close()
                                End If
                            End Sub
