@@ -2,11 +2,6 @@ Imports System.Data.SqlClient
 
 Public Class frmCambiarPassword
 
-    ''' <summary>
-    ''' Stays True unless the new password is stored.
-    ''' </summary>
-    Public CANCELADO As Boolean = True
-
     Private Sub frmCambiarPassword_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         txtTitulo.Text = "CAMBIAR CONTRASEÑA DE " & mDATOS.USUARIO
     End Sub
@@ -41,12 +36,10 @@ Public Class frmCambiarPassword
 
         MessageBox.Show("La contraseña ha sido cambiada.", "ATENCION", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-        CANCELADO = False
         Me.Close()
     End Sub
 
     Private Sub cmdCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click
-        CANCELADO = True
         Me.Close()
     End Sub
 End Class

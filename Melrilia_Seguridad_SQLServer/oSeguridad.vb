@@ -75,26 +75,21 @@ Public Class oSeguridad
     End Function
 
     Friend Shared Function SELECT_GRUPOS() As List(Of String)
-        Dim grupos As New List(Of String)
-        Using cnn As New SqlClient.SqlConnection(CADENA_CONEXION_SQLSERVER(Integer.MinValue))
-            cnn.Open()
-            Using cmd As New SqlClient.SqlCommand("SELECT GRUPO FROM SEGURIDAD_GRUPOS ORDER BY GRUPO", cnn)
-                Using dr As SqlClient.SqlDataReader = cmd.ExecuteReader()
-                    While dr.Read
-                        grupos.Add(dr("GRUPO").ToString)
-                    End While
-                End Using
-            End Using
-        End Using
-        Return grupos
+        Return LISTA("SELECT GRUPO FROM SEGURIDAD_GRUPOS ORDER BY GRUPO", "")
     End Function
 
     Friend Shared Function SELECT_GRUPOS_USUARIO(usuario As String) As List(Of String)
+        Return LISTA("SELECT GRUPO FROM SEGURIDAD_USUARIOS_GRUPOS WHERE USUARIO = @USUARIO", usuario)
+    End Function
+
+    ''' <summary>
+    ''' The GRUPO column of the query's rows.
+    ''' </summary>
+    Private Shared Function LISTA(sql As String, usuario As String) As List(Of String)
         Dim grupos As New List(Of String)
         Using cnn As New SqlClient.SqlConnection(CADENA_CONEXION_SQLSERVER(Integer.MinValue))
             cnn.Open()
-            Using cmd As New SqlClient.SqlCommand("SELECT GRUPO FROM SEGURIDAD_USUARIOS_GRUPOS " +
-                                                  "WHERE USUARIO = @USUARIO", cnn)
+            Using cmd As New SqlClient.SqlCommand(sql, cnn)
                 cmd.Parameters.AddWithValue("@USUARIO", usuario)
                 Using dr As SqlClient.SqlDataReader = cmd.ExecuteReader()
                     While dr.Read
