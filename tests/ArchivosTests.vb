@@ -59,12 +59,7 @@ Public Class ArchivosTests
                    Ui.Mensaje(),
                    Ui.Ventana(Of frmArchivos_rubros)(Sub(f)
                                                          descripcion = oTABLA_RUBROS.SELECT_DESCRIPCION(71)
-                                                         Using cnn As New SqlClient.SqlConnection(mDATOS.CADENA_CONEXION_SQLSERVER())
-                                                             cnn.Open()
-                                                             Dim trs = cnn.BeginTransaction
-                                                             registro = oCOMPROBANTES.INSERT(trs, 1, Date.Today, 1, "", "", 71, "")
-                                                             trs.Commit()
-                                                         End Using
+                                                         Base.EnTransaccion(Sub(trs) registro = oCOMPROBANTES.INSERT(trs, 1, Date.Today, 1, "", "", 71, ""))
                                                          Base.Elegir(f.dg, "dgcCodigo", 71)
                                                          f.BorrarToolStripButton.PerformClick()
                                                      End Sub),

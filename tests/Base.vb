@@ -55,6 +55,18 @@ Public Class Base
         End Using
     End Function
 
+    ''' <summary>
+    ''' Runs the work in a transaction of its own, committed or rolled back as asked.
+    ''' </summary>
+    Public Shared Sub EnTransaccion(trabajo As Action(Of SqlClient.SqlTransaction), Optional confirmar As Boolean = True)
+        Using cnn As New SqlClient.SqlConnection(mDATOS.CADENA_CONEXION_SQLSERVER())
+            cnn.Open()
+            Dim trs = cnn.BeginTransaction
+            trabajo(trs)
+            If confirmar Then trs.Commit() Else trs.Rollback()
+        End Using
+    End Sub
+
     Public Shared Function Escalar(sql As String, ParamArray valores() As Object) As Object
         Using cnn As New SqlClient.SqlConnection(mDATOS.CADENA_CONEXION_SQLSERVER())
             cnn.Open()

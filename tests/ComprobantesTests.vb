@@ -4,12 +4,9 @@ Public Class ComprobantesTests
     End Sub
 
     Private Shared Function Comprobante(fecha As Date, descripcion As String) As Integer
-        Using cnn As New SqlClient.SqlConnection(mDATOS.CADENA_CONEXION_SQLSERVER())
-            cnn.Open()
-            Dim trs = cnn.BeginTransaction
-            Comprobante = oCOMPROBANTES.INSERT(trs, oCOMPROBANTES.SELECT_MAX_NUMERO() + 1, fecha, 1, "", descripcion, 0, "")
-            trs.Commit()
-        End Using
+        Dim registro As Integer
+        Base.EnTransaccion(Sub(trs) registro = oCOMPROBANTES.INSERT(trs, oCOMPROBANTES.SELECT_MAX_NUMERO() + 1, fecha, 1, "", descripcion, 0, ""))
+        Return registro
     End Function
 
     Private Shared Function Registros(dg As DataGridView) As List(Of Integer)

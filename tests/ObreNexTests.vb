@@ -8,26 +8,17 @@ Public Class ObreNexTests
         Base.Preparar()
     End Sub
 
-    Private Shared Sub EnTransaccion(trabajo As Action(Of SqlTransaction), Optional confirmar As Boolean = True)
-        Using cnn As New SqlConnection(mDATOS.CADENA_CONEXION_SQLSERVER(Integer.MinValue))
-            cnn.Open()
-            Dim trs As SqlTransaction = cnn.BeginTransaction
-            trabajo(trs)
-            If confirmar Then trs.Commit() Else trs.Rollback()
-        End Using
-    End Sub
-
     <Fact>
     Sub Comprobantes_numeran_REGISTRO_desde_el_mayor_mas_uno()
         Dim primero, segundo As Integer
-        EnTransaccion(Sub(trs)
+        Base.EnTransaccion(Sub(trs)
                           primero = oCOMPROBANTES.INSERT(trs, 900, #12/1/2024#, 1, "UNO", "", 0, "")
                           segundo = oCOMPROBANTES.INSERT(trs, 901, #12/1/2024#, 1, "UNO", "", 0, "")
                       End Sub)
         Assert.Equal(primero + 1, segundo)
         Assert.Equal(1, oCOMPROBANTES.SELECT_COUNT(segundo))
         Assert.True(oCOMPROBANTES.SELECT_MAX_NUMERO() >= 901)
-        EnTransaccion(Sub(trs)
+        Base.EnTransaccion(Sub(trs)
                           oCOMPROBANTES.DELETE(trs, primero)
                           oCOMPROBANTES.DELETE(trs, segundo)
                       End Sub)
@@ -37,26 +28,26 @@ Public Class ObreNexTests
     <Fact>
     Sub Personas_se_encuentran_por_tipo_y_numero_de_documento()
         Dim numero As Integer
-        EnTransaccion(Sub(trs) numero = oTABLA_PERSONAS.INSERT(trs, "PEREZ", "ANA", mTIPOS.TiposDocumentoENUM.DNI, "30111222", #3/5/1990#, mTIPOS.TiposSexoENUM.Femenino, "", "", ""))
+        Base.EnTransaccion(Sub(trs) numero = oTABLA_PERSONAS.INSERT(trs, "PEREZ", "ANA", mTIPOS.TiposDocumentoENUM.DNI, "30111222", #3/5/1990#, mTIPOS.TiposSexoENUM.Femenino, "", "", ""))
         Assert.Equal(numero, oTABLA_PERSONAS.SELECT_NUMERO(mTIPOS.TiposDocumentoENUM.DNI, "30111222"))
         Assert.Equal(0, oTABLA_PERSONAS.SELECT_NUMERO(mTIPOS.TiposDocumentoENUM.LE, "30111222"))
         Assert.Equal("PEREZ, ANA", oTABLA_PERSONAS.SELECT_NOMBRE(numero))
-        EnTransaccion(Sub(trs) oTABLA_PERSONAS.DELETE(trs, numero))
+        Base.EnTransaccion(Sub(trs) oTABLA_PERSONAS.DELETE(trs, numero))
         Assert.False(oTABLA_PERSONAS.EXISTE(numero))
     End Sub
 
     <Fact>
     Sub Una_clave_repetida_falla_y_una_transaccion_deshecha_no_deja_nada()
-        EnTransaccion(Sub(trs) oTABLA_RUBROS.INSERT(trs, 801, "REPETIDO"))
-        Assert.Throws(Of SqlException)(Sub() EnTransaccion(Sub(trs) oTABLA_RUBROS.INSERT(trs, 801, "OTRO")))
+        Base.EnTransaccion(Sub(trs) oTABLA_RUBROS.INSERT(trs, 801, "REPETIDO"))
+        Assert.Throws(Of SqlException)(Sub() Base.EnTransaccion(Sub(trs) oTABLA_RUBROS.INSERT(trs, 801, "OTRO")))
         Assert.Equal("REPETIDO", oTABLA_RUBROS.SELECT_DESCRIPCION(801))
 
-        EnTransaccion(Sub(trs)
+        Base.EnTransaccion(Sub(trs)
                           oTABLA_RUBROS.INSERT(trs, 802, "DESHECHO")
                           oTABLA_RUBROS.DELETE(trs, 801)
                       End Sub, False)
         Assert.False(oTABLA_RUBROS.EXISTE(802))
         Assert.True(oTABLA_RUBROS.EXISTE(801))
-        EnTransaccion(Sub(trs) oTABLA_RUBROS.DELETE(trs, 801))
+        Base.EnTransaccion(Sub(trs) oTABLA_RUBROS.DELETE(trs, 801))
     End Sub
 End Class

@@ -4,12 +4,9 @@ Public Class PersonasTests
     End Sub
 
     Public Shared Function NuevaPersona(apellido As String, documento As String) As Integer
-        Using cnn As New SqlClient.SqlConnection(mDATOS.CADENA_CONEXION_SQLSERVER())
-            cnn.Open()
-            Dim trs = cnn.BeginTransaction
-            NuevaPersona = oTABLA_PERSONAS.INSERT(trs, apellido, "ANA", mTIPOS.TiposDocumentoENUM.DNI, documento, #3/5/1990#, mTIPOS.TiposSexoENUM.Femenino, "", "", "")
-            trs.Commit()
-        End Using
+        Dim numero As Integer
+        Base.EnTransaccion(Sub(trs) numero = oTABLA_PERSONAS.INSERT(trs, apellido, "ANA", mTIPOS.TiposDocumentoENUM.DNI, documento, #3/5/1990#, mTIPOS.TiposSexoENUM.Femenino, "", "", ""))
+        Return numero
     End Function
 
     Private Shared Function Grabar(cambio As Action(Of frmPersonas_grabar)) As Ui.Paso

@@ -7,22 +7,12 @@ Public Class SeguridadTests
     End Sub
 
     Private Shared Sub ConUsuario(usuario As String, password As String, prueba As Action)
-        Using cnn As New SqlClient.SqlConnection(mDATOS.CADENA_CONEXION_SQLSERVER())
-            cnn.Open()
-            Dim trs = cnn.BeginTransaction
-            oSEGURIDAD_USUARIOS.INSERT(trs, usuario, EncriptaDES(password, KeyDES, KeyDES), usuario, False)
-            trs.Commit()
-        End Using
+        Base.EnTransaccion(Sub(trs) oSEGURIDAD_USUARIOS.INSERT(trs, usuario, EncriptaDES(password, KeyDES, KeyDES), usuario, False))
         Try
             prueba()
         Finally
             mDATOS.USUARIO = "SUPERVISOR"
-            Using cnn As New SqlClient.SqlConnection(mDATOS.CADENA_CONEXION_SQLSERVER())
-                cnn.Open()
-                Dim trs = cnn.BeginTransaction
-                oSEGURIDAD_USUARIOS.DELETE(trs, usuario)
-                trs.Commit()
-            End Using
+            Base.EnTransaccion(Sub(trs) oSEGURIDAD_USUARIOS.DELETE(trs, usuario))
         End Try
     End Sub
 
