@@ -32,7 +32,8 @@ Public Class ArchivosTests
     <Fact>
     Sub Rubros_alta_con_sus_controles_modificacion_y_baja_negada_mientras_un_comprobante_lo_usa()
         Dim descripcion As String = ""
-        Dim registro As Integer
+        Dim registro, rubros, quedan As Integer
+        Dim tras_modificar, tras_borrar As New List(Of String)
         Dim grabar = Function(codigo As String, texto As String) Ui.Ventana(Of frmArchivos_rubros_grabar)(Sub(f)
                                                                                                                f.txtCodigo.Text = codigo
                                                                                                                f.txtDescripcion.Text = texto
@@ -59,6 +60,8 @@ Public Class ArchivosTests
                    Ui.Mensaje(),
                    Ui.Ventana(Of frmArchivos_rubros)(Sub(f)
                                                          descripcion = oTABLA_RUBROS.SELECT_DESCRIPCION(71)
+                                                         tras_modificar = Base.Filas(f.dg, "dgcCodigo", "dgcDescripcion")
+                                                         rubros = CInt(Base.Escalar("SELECT COUNT(*) FROM TABLA_RUBROS"))
                                                          Base.EnTransaccion(Sub(trs) registro = oCOMPROBANTES.INSERT(trs, 1, Date.Today, 1, "", "", 71, ""))
                                                          Base.Elegir(f.dg, "dgcCodigo", 71)
                                                          f.BorrarToolStripButton.PerformClick()
@@ -69,7 +72,12 @@ Public Class ArchivosTests
                                                          f.BorrarToolStripButton.PerformClick()
                                                      End Sub),
                    Ui.Mensaje(DialogResult.Yes), Ui.Mensaje(),
-                   Ui.Ventana(Of frmArchivos_rubros)(Sub(f) f.cmdSalir.PerformClick()),
+                   Ui.Ventana(Of frmArchivos_rubros)(Sub(f)
+                                                         f.dg.Sort(f.dg.Columns("dgcDescripcion"), ComponentModel.ListSortDirection.Ascending)
+                                                         tras_borrar = Base.Filas(f.dg, "dgcCodigo")
+                                                         quedan = CInt(Base.Escalar("SELECT COUNT(*) FROM TABLA_RUBROS"))
+                                                         f.cmdSalir.PerformClick()
+                                                     End Sub),
                    Ui.Ventana(Of frmMenu)(Sub(f) f.Close()))
         End Using
         Assert.Contains("número", Ui.Mensajes(0))
@@ -77,8 +85,13 @@ Public Class ArchivosTests
         Assert.Equal("El registro ha sido grabado.", Ui.Mensajes(2))
         Assert.Contains("ya existe", Ui.Mensajes(3))
         Assert.Equal("ROPA Y CALZADO", descripcion)
+        Assert.Contains("71 | ROPA Y CALZADO", tras_modificar)
+        Assert.DoesNotContain("71 | ROPA", tras_modificar)
+        Assert.Equal(rubros, tras_modificar.Count)
         Assert.Contains("No se puede borrar", Ui.Mensajes(5))
         Assert.Equal("El registro se ha borrado.", Ui.Mensajes(7))
         Assert.False(oTABLA_RUBROS.EXISTE(71))
+        Assert.DoesNotContain("71", tras_borrar)
+        Assert.Equal(quedan, tras_borrar.Count)
     End Sub
 End Class

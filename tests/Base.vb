@@ -36,6 +36,13 @@ Public Class Base
     End Sub
 
     ''' <summary>
+    ''' The rows the grid shows, each as its cells in the columns given, joined by " | ".
+    ''' </summary>
+    Public Shared Function Filas(dg As DataGridView, ParamArray columnas() As String) As List(Of String)
+        Return dg.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) String.Join(" | ", columnas.Select(Function(c) r.Cells(c).Value))).ToList()
+    End Function
+
+    ''' <summary>
     ''' Fills frmBase_datos_crear with the stand-in's location and starts it, answering what it shows
     ''' with the steps given. Returns the form's cancelado.
     ''' </summary>

@@ -18,6 +18,7 @@ Public Class ComprobantesTests
         Dim persona As Integer = PersonasTests.NuevaPersona("AYUDADA", "28444555")
         If Not oTABLA_RUBROS.EXISTE(5) Then Base.Escalar("INSERT INTO TABLA_RUBROS (CODIGO, DESCRIPCION) VALUES (5, 'ALIMENTOS')")
         Dim registro As Integer, numero As Integer, descripcion As String = "", encontrados As New List(Of Integer)
+        Dim tras_modificar, tras_borrar As New List(Of String)
         Using menu As New frmMenu
             Ui.Con(Sub() menu.ShowDialog(),
                    Ui.Ventana(Of frmMenu)(Sub(f) f.RemitoToolStripButton1.PerformClick()),
@@ -47,6 +48,7 @@ Public Class ComprobantesTests
                    Ui.Ventana(Of frmMovimientos_remitos)(Sub(f)
                                                              numero = CInt(Base.Escalar("SELECT NUMERO FROM COMPROBANTES WHERE REGISTRO = @P0", registro))
                                                              descripcion = CStr(Base.Escalar("SELECT NOMBRE_PERSONA + ' / ' + DESCRIPCION FROM COMPROBANTES WHERE REGISTRO = @P0", registro))
+                                                             tras_modificar = Base.Filas(f.dg, "dgcRegistro", "Column5")
                                                              f.BuscarParametrizadoToolStripMenuItem.PerformClick()
                                                          End Sub),
                    Ui.Ventana(Of frmBuscarComprobantes1)(Sub(f)
@@ -59,9 +61,14 @@ Public Class ComprobantesTests
                                                              f.BorrarToolStripButton1.PerformClick()
                                                          End Sub),
                    Ui.Mensaje(DialogResult.Yes), Ui.Mensaje(),
-                   Ui.Ventana(Of frmMovimientos_remitos)(Sub(f) f.SalirToolStripButton.PerformClick()),
+                   Ui.Ventana(Of frmMovimientos_remitos)(Sub(f)
+                                                             tras_borrar = Base.Filas(f.dg, "dgcRegistro")
+                                                             f.SalirToolStripButton.PerformClick()
+                                                         End Sub),
                    Ui.Ventana(Of frmMenu)(Sub(f) f.Close()))
         End Using
+        Assert.Equal({registro & " | BOLSON DE ALIMENTOS"}, tras_modificar)
+        Assert.Empty(tras_borrar)
         Assert.Equal("AYUDADA, ANA / BOLSON DE ALIMENTOS", descripcion)
         Assert.Equal({registro}, encontrados)
         Assert.Equal(0, oCOMPROBANTES.SELECT_COUNT(registro))
@@ -72,10 +79,11 @@ Public Class ComprobantesTests
         Dim hoy As Integer = Comprobante(Date.Today, "FILTRO")
         Dim mes_pasado As Integer = Comprobante(DateSerial(Date.Today.Year, Date.Today.Month - 1, 1), "FILTRO")
         Dim año_pasado As Integer = Comprobante(Date.Today.AddYears(-1), "FILTRO")
+        Dim proximo_domingo As Integer = Comprobante(Date.Today.AddDays(7 - Date.Today.DayOfWeek), "FILTRO")
         Dim vistos As New Dictionary(Of String, List(Of Integer))
         Dim filtro = Function(nombre As String, elegir As Func(Of frmMovimientos_remitos, ToolStripMenuItem)) Ui.Ventana(Of frmMovimientos_remitos)(Sub(f)
                                                                                                                                                         elegir(f).PerformClick()
-                                                                                                                                                        vistos(nombre) = Registros(f.dg).Intersect({hoy, mes_pasado, año_pasado}).ToList()
+                                                                                                                                                        vistos(nombre) = Registros(f.dg).Intersect({hoy, mes_pasado, año_pasado, proximo_domingo}).ToList()
                                                                                                                                                     End Sub)
         Using f As New frmMovimientos_remitos
             Ui.Con(Sub() f.ShowDialog(),
@@ -88,10 +96,10 @@ Public Class ComprobantesTests
         End Using
         Assert.Equal({hoy}, vistos("hoy"))
         Assert.Equal({hoy}, vistos("semana"))
-        Assert.Equal({hoy}, vistos("mes"))
-        Assert.Equal(If(Date.Today.Month = 1, {hoy}, {hoy, mes_pasado}), vistos("año").OrderBy(Function(r) r).ToArray())
+        Assert.Equal({hoy}, vistos("mes").Except({proximo_domingo}))
+        Assert.Equal(If(Date.Today.Month = 1, {hoy}, {hoy, mes_pasado}), vistos("año").Except({proximo_domingo}).OrderBy(Function(r) r).ToArray())
         Assert.Equal({mes_pasado}, vistos("mes pasado"))
-        For Each r In {hoy, mes_pasado, año_pasado}
+        For Each r In {hoy, mes_pasado, año_pasado, proximo_domingo}
             Base.Escalar("DELETE FROM COMPROBANTES WHERE REGISTRO = @P0", r)
         Next
     End Sub

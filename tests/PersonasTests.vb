@@ -20,7 +20,8 @@ Public Class PersonasTests
     Sub Beneficiarios_alta_con_sus_controles_filtro_modificacion_y_baja()
         Base.Escalar("DELETE FROM TABLA_PERSONAS WHERE NUMERO_DOCUMENTO IN ('20999888', '31222333')")
         NuevaPersona("EXISTENTE", "20999888")
-        Dim filtradas As Integer, nombre As String = ""
+        Dim filtradas, personas As Integer, nombre As String = ""
+        Dim tras_modificar, tras_borrar As New List(Of String)
         Using menu As New frmMenu
             Ui.Con(Sub() menu.ShowDialog(),
                    Ui.Ventana(Of frmMenu)(Sub(f) f.PersonasToolStripButton1.PerformClick()),
@@ -45,11 +46,17 @@ Public Class PersonasTests
                    Grabar(Sub(f) f.txtNombre.Text = "LUIS ALBERTO"), Ui.Mensaje(),
                    Ui.Ventana(Of frmPersonas)(Sub(f)
                                                   nombre = oTABLA_PERSONAS.SELECT_NOMBRE(oTABLA_PERSONAS.SELECT_NUMERO(mTIPOS.TiposDocumentoENUM.DNI, "31222333"))
+                                                  tras_modificar = Base.Filas(f.dg, "dgcNumero_documento", "Column1")
                                                   Base.Elegir(f.dg, "dgcNumero_documento", "31222333")
                                                   f.BorrarToolStripButton1.PerformClick()
                                               End Sub),
                    Ui.Mensaje(DialogResult.Yes), Ui.Mensaje(),
-                   Ui.Ventana(Of frmPersonas)(Sub(f) f.SalirToolStripButton1.PerformClick()),
+                   Ui.Ventana(Of frmPersonas)(Sub(f)
+                                                  f.ApellidoNombreToolStripTextBox1.Text = ""
+                                                  tras_borrar = Base.Filas(f.dg, "dgcNumero_documento")
+                                                  personas = CInt(Base.Escalar("SELECT COUNT(*) FROM TABLA_PERSONAS"))
+                                                  f.SalirToolStripButton1.PerformClick()
+                                              End Sub),
                    Ui.Ventana(Of frmMenu)(Sub(f) f.Close()))
         End Using
         Assert.Equal("Seleccione el tipo de documento.", Ui.Mensajes(0))
@@ -60,6 +67,9 @@ Public Class PersonasTests
         Assert.Equal("El registro ha sido grabado.", Ui.Mensajes(5))
         Assert.Equal(1, filtradas)
         Assert.Equal("GOMEZ, LUIS ALBERTO", nombre)
+        Assert.Equal({"31222333 | GOMEZ, LUIS ALBERTO"}, tras_modificar)
+        Assert.DoesNotContain("31222333", tras_borrar)
+        Assert.Equal(personas, tras_borrar.Count)
         Assert.Equal(0, oTABLA_PERSONAS.SELECT_NUMERO(mTIPOS.TiposDocumentoENUM.DNI, "31222333"))
     End Sub
 
@@ -67,6 +77,7 @@ Public Class PersonasTests
     Sub Certificaciones_negativas_de_un_beneficiario_alta_modificacion_y_baja()
         Dim numero As Integer = NuevaPersona("CERTIFICADA", "27555444")
         Dim observaciones As String = "", filas As Integer
+        Dim tras_modificar, tras_borrar As New List(Of String)
         Dim grabar = Function(fecha As String, texto As String) Ui.Ventana(Of frmMovimientos_beneficiarios_certificaciones_negativa_grabar)(Sub(f)
                                                                                                                                                  If fecha IsNot Nothing Then f.txtFecha.Text = fecha
                                                                                                                                                  f.txtObservaciones.Text = texto
@@ -89,12 +100,16 @@ Public Class PersonasTests
                    grabar(Nothing, "NO RECIBE AYUDA"),
                    Ui.Ventana(Of frmMovimientos_beneficiarios_certificaciones_negativa)(Sub(f)
                                                                                             Base.Elegir(f.dg, "dgcFecha", f.dg.Rows(0).Cells("dgcFecha").Value)
+                                                                                            tras_modificar = Base.Filas(f.dg, "Column1")
                                                                                             observaciones = CStr(Base.Escalar("SELECT OBSERVACIONES FROM TABLA_PERSONAS_CERTIFICACIONES_NEGATIVA WHERE NUMERO = @P0", numero))
                                                                                             filas = CInt(Base.Escalar("SELECT COUNT(*) FROM TABLA_PERSONAS_CERTIFICACIONES_NEGATIVA WHERE NUMERO = @P0", numero))
                                                                                             f.BorrarToolStripButton1.PerformClick()
                                                                                         End Sub),
                    Ui.Mensaje(DialogResult.Yes), Ui.Mensaje(),
-                   Ui.Ventana(Of frmMovimientos_beneficiarios_certificaciones_negativa)(Sub(f) f.SalirToolStripButton1.PerformClick()),
+                   Ui.Ventana(Of frmMovimientos_beneficiarios_certificaciones_negativa)(Sub(f)
+                                                                                            tras_borrar = Base.Filas(f.dg, "Column1")
+                                                                                            f.SalirToolStripButton1.PerformClick()
+                                                                                        End Sub),
                    Ui.Ventana(Of frmPersonas)(Sub(f) f.Close()),
                    Ui.Ventana(Of frmMenu)(Sub(f) f.Close()))
         End Using
@@ -102,6 +117,8 @@ Public Class PersonasTests
         Assert.Equal("El registro ha sido grabado.", Ui.Mensajes(1))
         Assert.Equal("NO RECIBE AYUDA", observaciones)
         Assert.Equal(1, filas)
+        Assert.Equal({"NO RECIBE AYUDA"}, tras_modificar)
+        Assert.Empty(tras_borrar)
         Assert.Equal(0, CInt(Base.Escalar("SELECT COUNT(*) FROM TABLA_PERSONAS_CERTIFICACIONES_NEGATIVA WHERE NUMERO = @P0", numero)))
     End Sub
 End Class

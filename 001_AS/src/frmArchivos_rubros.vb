@@ -103,7 +103,7 @@ Public Class frmArchivos_rubros
                 trn.Commit()
             End Using
             'AQUI ELIMINAMOS LA LINEA ANTES DE AGREGAR EL NUEVO VALOR
-            dg.Rows.Remove(dg.CurrentRow)
+            CType(dg.CurrentRow.DataBoundItem, DataRowView).Delete()
             'aca cargamos el nuevo registro al dataTable de la grilla
             Dim SELECT_SQL As String
             SELECT_SQL = oTABLA_RUBROS.SQL & " WHERE TABLA_RUBROS.CODIGO = @CODIGO"
@@ -156,7 +156,7 @@ Public Class frmArchivos_rubros
             trn.Commit()
         End Using
         ' The grid row is removed only after the commit, so a failed delete leaves it on screen.
-        dg.Rows.Remove(dg.CurrentRow)
+        CType(dg.CurrentRow.DataBoundItem, DataRowView).Delete()
         Totaliza()
 
         MostrarInformacion("El registro se ha borrado.", "ARCHIVOS > CODIGOS DE RUBRO > Borrar")

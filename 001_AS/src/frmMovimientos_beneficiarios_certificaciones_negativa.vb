@@ -117,7 +117,7 @@ Public Class frmMovimientos_beneficiarios_certificaciones_negativa
                     ' Removing the current grid row deletes its bound row. AcceptChanges then
                     ' drops it from dtRegistros, so the reloaded row can be imported even if the
                     ' date is unchanged.
-                    dg.Rows.Remove(dg.CurrentRow)
+                    CType(dg.CurrentRow.DataBoundItem, DataRowView).Delete()
                     dtRegistros.AcceptChanges()
 
                     Using da_datos As New SqlDataAdapter(oTABLA_PERSONAS_CERTIFICACIONES_NEGATIVA.SQL & " WHERE TABLA_PERSONAS_CERTIFICACIONES_NEGATIVA.NUMERO = @NUMERO AND TABLA_PERSONAS_CERTIFICACIONES_NEGATIVA.FECHA = @FECHA",
@@ -174,7 +174,7 @@ Public Class frmMovimientos_beneficiarios_certificaciones_negativa
         End Using
 
         ' The grid changes only after the commit, so a failed DELETE leaves the list as it was.
-        dg.Rows.Remove(dg.CurrentRow)
+        CType(dg.CurrentRow.DataBoundItem, DataRowView).Delete()
         dtRegistros.AcceptChanges()
 
         MessageBox.Show("El registro ha sido eliminado.", "ATENCION",

@@ -95,7 +95,7 @@ Public Class frmMovimientos_remitos
                     tx.Commit()
                 End Using
 
-                dg.Rows.Remove(dg.CurrentRow)
+                CType(dg.CurrentRow.DataBoundItem, DataRowView).Delete()
 
                 Dim s = SQL & " WHERE REGISTRO = " & .PARAMETRO_REGISTRO
 
@@ -139,7 +139,7 @@ Public Class frmMovimientos_remitos
             tx.Commit()
         End Using
 
-        dg.Rows.Remove(dg.CurrentRow)
+        CType(dg.CurrentRow.DataBoundItem, DataRowView).Delete()
         dtRegistros.AcceptChanges()
 
         MessageBox.Show("El registro ha sido eliminado.",
@@ -270,7 +270,7 @@ Public Class frmMovimientos_remitos
 
             Dim ff = DateSerial(Date.Today.Year,
                                 Date.Today.Month,
-                                Date.Today.Day - Date.Today.DayOfWeek + 7)
+                                Date.Today.Day - Date.Today.DayOfWeek + 6)
 
             Dim ffS = Format(ff, "yyyyMMdd")
 

@@ -78,7 +78,7 @@ Public Class frmPersonas
             If .CANCELADO = False Then
                 ' Drop the old row first so the re-imported copy does not appear twice in the
                 ' list.
-                dg.Rows.Remove(dg.CurrentRow)
+                CType(dg.CurrentRow.DataBoundItem, DataRowView).Delete()
                 Using cn As New SqlConnection(mDATOS.CADENA_CONEXION_SQLSERVER(Integer.MinValue))
                     cn.Open()
                     Using da As New SqlDataAdapter(SQL_SELECT() & " WHERE NUMERO = " & .PARAMETRO_NUMERO, cn)
@@ -121,7 +121,7 @@ Public Class frmPersonas
             ts.Commit()
         End Using
         ' The row leaves the grid only after the commit has succeeded.
-        dg.Rows.Remove(dg.CurrentRow)
+        CType(dg.CurrentRow.DataBoundItem, DataRowView).Delete()
         Totaliza()
         MessageBox.Show("El registro ha sido eliminado.", "ATENCION", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
