@@ -10,7 +10,7 @@ Public Class ComprobantesTests
     End Function
 
     Private Shared Function Registros(dg As DataGridView) As List(Of Integer)
-        Return dg.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells("dgcRegistro").Value)).ToList()
+        Return Base.Filas(dg, "dgcRegistro").Select(Function(v) CInt(v)).ToList()
     End Function
 
     <Fact>
