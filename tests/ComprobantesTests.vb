@@ -17,12 +17,17 @@ Public Class ComprobantesTests
     Sub Comprobantes_alta_con_busqueda_de_persona_modificacion_busqueda_por_numero_y_baja()
         Dim persona As Integer = PersonasTests.NuevaPersona("AYUDADA", "28444555")
         If Not oTABLA_RUBROS.EXISTE(5) Then Base.Escalar("INSERT INTO TABLA_RUBROS (CODIGO, DESCRIPCION) VALUES (5, 'ALIMENTOS')")
+        Dim otro As Integer = Comprobante(Date.Today, "OTRO")
         Dim registro As Integer, numero As Integer, descripcion As String = "", encontrados As New List(Of Integer)
-        Dim tras_modificar, tras_borrar As New List(Of String)
+        Dim tras_modificar, tras_borrar As New List(Of String), elegidos As New List(Of Integer)
         Using menu As New frmMenu
             Ui.Con(Sub() menu.ShowDialog(),
                    Ui.Ventana(Of frmMenu)(Sub(f) f.RemitoToolStripButton1.PerformClick()),
-                   Ui.Ventana(Of frmMovimientos_remitos)(Sub(f) f.NuevoToolStripButton1.PerformClick()),
+                   Ui.Ventana(Of frmMovimientos_remitos)(Sub(f)
+                                                             f.FiltroHoyToolStripMenuItem.PerformClick()
+                                                             Base.Elegir(f.dg, "dgcRegistro", otro)
+                                                             f.NuevoToolStripButton1.PerformClick()
+                                                         End Sub),
                    Ui.Ventana(Of frmMovimientos_remitos_grabar)(Sub(f) f.cmdBuscarPersona.PerformClick()),
                    Ui.Ventana(Of frmBuscarPersona)(Sub(f)
                                                        Base.Elegir(f.dg, "dgcNumero", persona)
@@ -37,6 +42,7 @@ Public Class ComprobantesTests
                    Ui.Mensaje(),
                    Ui.Ventana(Of frmMovimientos_remitos)(Sub(f)
                                                              registro = CInt(Base.Escalar("SELECT MAX(REGISTRO) FROM COMPROBANTES"))
+                                                             elegidos.Add(f.dg.CurrentRow.Cells("dgcRegistro").Value)
                                                              Base.Elegir(f.dg, "dgcRegistro", registro)
                                                              f.ModificarToolStripButton1.PerformClick()
                                                          End Sub),
@@ -48,6 +54,7 @@ Public Class ComprobantesTests
                    Ui.Ventana(Of frmMovimientos_remitos)(Sub(f)
                                                              numero = CInt(Base.Escalar("SELECT NUMERO FROM COMPROBANTES WHERE REGISTRO = @P0", registro))
                                                              descripcion = CStr(Base.Escalar("SELECT NOMBRE_PERSONA + ' / ' + DESCRIPCION FROM COMPROBANTES WHERE REGISTRO = @P0", registro))
+                                                             elegidos.Add(f.dg.CurrentRow.Cells("dgcRegistro").Value)
                                                              tras_modificar = Base.Filas(f.dg, "dgcRegistro", "Column5")
                                                              f.BuscarParametrizadoToolStripMenuItem.PerformClick()
                                                          End Sub),
@@ -67,7 +74,9 @@ Public Class ComprobantesTests
                                                          End Sub),
                    Ui.Ventana(Of frmMenu)(Sub(f) f.Close()))
         End Using
-        Assert.Equal({registro & " | BOLSON DE ALIMENTOS"}, tras_modificar)
+        Base.Escalar("DELETE FROM COMPROBANTES WHERE REGISTRO = @P0", otro)
+        Assert.Equal({registro, registro}, elegidos)
+        Assert.Equal({registro & " | BOLSON DE ALIMENTOS", otro & " | OTRO"}, tras_modificar)
         Assert.Empty(tras_borrar)
         Assert.Equal("AYUDADA, ANA / BOLSON DE ALIMENTOS", descripcion)
         Assert.Equal({registro}, encontrados)

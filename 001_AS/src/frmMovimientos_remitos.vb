@@ -167,7 +167,7 @@ Public Class frmMovimientos_remitos
                 bsComprobantes.Sort = "NUMERO DESC"
 
                 dg.AutoGenerateColumns = False
-                dg.DataSource = dtRegistros
+                dg.DataSource = bsComprobantes
             End Using
         End Using
 
