@@ -38,5 +38,12 @@ Public Class InicioTests
         Assert.Equal("Villa Prueba", municipio)
         Assert.Equal("VER: 001001", version)
         Assert.Equal("Calle 1", oPARAMETROS.SELECT_DIRECCION_MUNICIPIO1())
+
+        ' A configuration made from the template holds the proxy settings too.
+        mDATOS.PATH_ARCHIVOS_DE_PROGRAMA = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+        oConfiguracionLocal.Inicio()
+        Assert.Equal({"", "", ""}, {oConfiguracionLocal.PROXY_URI, oConfiguracionLocal.PROXY_USER, oConfiguracionLocal.PROXY_PASSWORD})
+        mDATOS.PATH_ARCHIVOS_DE_PROGRAMA = Application.StartupPath
+        oConfiguracionLocal.Inicio()
     End Sub
 End Class

@@ -45,8 +45,10 @@ Public Class ObreNexTests
         Base.EnTransaccion(Sub(trs)
                           oTABLA_RUBROS.INSERT(trs, 802, "DESHECHO")
                           oTABLA_RUBROS.DELETE(trs, 801)
+                          oSEGURIDAD_MODULOS.DELETE_SEGURIDAD_MODULOS(trs, "AS", "SEGURIDAD", "ADMINISTRACION")
                       End Sub, False)
         Assert.False(oTABLA_RUBROS.EXISTE(802))
+        Assert.True(oSEGURIDAD_PERMISOS.EXISTE("SUPERVISORES", "AS", "SEGURIDAD", "ADMINISTRACION"))
         Assert.True(oTABLA_RUBROS.EXISTE(801))
         Base.EnTransaccion(Sub(trs) oTABLA_RUBROS.DELETE(trs, 801))
     End Sub

@@ -20,7 +20,7 @@ Public Class PersonasTests
     Sub Beneficiarios_alta_con_sus_controles_filtro_modificacion_y_baja()
         Base.Escalar("DELETE FROM TABLA_PERSONAS WHERE NUMERO_DOCUMENTO IN ('20999888', '31222333')")
         NuevaPersona("EXISTENTE", "20999888")
-        Dim filtradas, personas As Integer, nombre As String = ""
+        Dim filtradas, personas As Integer, nombre As String = "", nacimiento As Object = Nothing
         Dim tras_modificar, tras_borrar As New List(Of String)
         Using menu As New frmMenu
             Ui.Con(Sub() menu.ShowDialog(),
@@ -39,13 +39,18 @@ Public Class PersonasTests
                    Grabar(Sub(f) f.txtNacimiento.Text = "05/03/1990"), Ui.Mensaje(),
                    Grabar(Sub(f) f.txtTipo_sexo.SelectedIndex = 1), Ui.Mensaje(),
                    Ui.Ventana(Of frmPersonas)(Sub(f)
+                                                  f.ApellidoNombreToolStripTextBox1.Text = "GO[M*Z%"
                                                   f.ApellidoNombreToolStripTextBox1.Text = "GOMEZ"
                                                   filtradas = f.dg.Rows.Count
                                                   f.ModificarToolStripButton1.PerformClick()
                                               End Sub),
-                   Grabar(Sub(f) f.txtNombre.Text = "LUIS ALBERTO"), Ui.Mensaje(),
+                   Grabar(Sub(f)
+                              f.txtNombre.Text = "LUIS ALBERTO"
+                              f.txtNacimiento.Text = ""
+                          End Sub), Ui.Mensaje(DialogResult.Yes), Ui.Mensaje(),
                    Ui.Ventana(Of frmPersonas)(Sub(f)
                                                   nombre = oTABLA_PERSONAS.SELECT_NOMBRE(oTABLA_PERSONAS.SELECT_NUMERO(mTIPOS.TiposDocumentoENUM.DNI, "31222333"))
+                                                  nacimiento = Base.Escalar("SELECT FECHA_NACIMIENTO FROM TABLA_PERSONAS WHERE NUMERO_DOCUMENTO = '31222333'")
                                                   tras_modificar = Base.Filas(f.dg, "dgcNumero_documento", "Column1")
                                                   Base.Elegir(f.dg, "dgcNumero_documento", "31222333")
                                                   f.BorrarToolStripButton1.PerformClick()
@@ -65,6 +70,9 @@ Public Class PersonasTests
         Assert.Equal("Fecha de nacimiento incorrecta.", Ui.Mensajes(3))
         Assert.Equal("Seleccione el Sexo.", Ui.Mensajes(4))
         Assert.Equal("El registro ha sido grabado.", Ui.Mensajes(5))
+        Assert.Contains("Continúa sin indicar la fecha?", Ui.Mensajes(6))
+        Assert.Equal("El registro ha sido grabado.", Ui.Mensajes(7))
+        Assert.Equal(DBNull.Value, nacimiento)
         Assert.Equal(1, filtradas)
         Assert.Equal("GOMEZ, LUIS ALBERTO", nombre)
         Assert.Equal({"31222333 | GOMEZ, LUIS ALBERTO"}, tras_modificar)

@@ -56,15 +56,16 @@ Public Class frmBase_datos_crear
 
         ' The work below runs on the UI thread, so the form does not respond until it finishes.
         Cursor = Cursors.WaitCursor
-        Refresh()
-
         txtCreando_la_base.Visible = True
+        Refresh()
 
         ' Checked again after the confirmation; the database is created only if it is still
         ' absent.
+        Dim creada As Boolean = False
         If mDATA_BASE.EXISTE_DATABASE(txtNombreServidor.Text, txtNombreInstancia.Text, txtLogin_name.Text, txtPassword.Text, mDATOS.NOMBRE_BASE_DATOS) = False Then
             Try
                 mDATA_BASE.CREATE_DATABASE(txtNombreServidor.Text, txtNombreInstancia.Text, txtFolder.Text, mDATOS.NOMBRE_BASE_DATOS, txtLogin_name.Text, txtPassword.Text)
+                creada = True
             Catch ex As Exception
                 MostrarExepcion("No se pudo crear la base de datos.", "CREATE_DATABASE en el formulario Crear base de datos.", ex, "Verifique los permisos del usuario.")
                 Cursor = Cursors.Default
@@ -102,9 +103,12 @@ Public Class frmBase_datos_crear
 
                 tr_SQLCreate_Table.Commit()
             Catch ex As Exception
-                ' After the rollback the application ends, so the settings below are never saved
-                ' on this path.
+                ' A database created here is dropped after the rollback, so a later attempt can
+                ' create it again. Then the application ends, so the settings below are never
+                ' saved on this path.
                 tr_SQLCreate_Table.Rollback()
+                cnn.Close()
+                If creada Then mDATA_BASE.DROP_DATABASE(txtNombreServidor.Text, txtNombreInstancia.Text, mDATOS.NOMBRE_BASE_DATOS, txtLogin_name.Text, txtPassword.Text)
                 MessageBox.Show("No se pudo crear todas las tablas de la base de datos." & vbNewLine & vbNewLine & "Detalles: " & ex.Message, "ATENCION", MessageBoxButtons.OK, MessageBoxIcon.Stop)
                 End
             End Try
@@ -144,7 +148,7 @@ Public Class frmBase_datos_crear
         ' Any result other than Cancel is taken as a chosen folder.
         If (FileDialogText.ShowDialog() <> Windows.Forms.DialogResult.Cancel) Then
             Me.txtFolder.Text = FileDialogText.SelectedPath
-            FileDialogText = Nothing
         End If
+        FileDialogText.Dispose()
     End Sub
 End Class

@@ -72,7 +72,7 @@ Public Class frmBuscarPersona
     ''' Brackets around [, ], * and % make LIKE in the BindingSource filter match them literally.
     ''' Quotes are doubled because the text sits inside a single-quoted literal.
     ''' </summary>
-    Private Function EscaparFiltro(ByVal Texto As String) As String
+    Public Shared Function EscaparFiltro(ByVal Texto As String) As String
         Dim sb As New System.Text.StringBuilder()
         For Each c As Char In Texto
             Select Case c

@@ -70,6 +70,7 @@ Public Class frmMovimientos_informe_ayudas_por_persona
                         ' viewer.
                         .Dispose()
                     End With
+                    rpt.Dispose()
                 Else
                     MostrarError("Fecha hasta inválida.", "LISTADOS > MOVIMIENTOS > Resúmen de ayudas económicas por persona", "")
                     txtFecha_hasta.Focus()

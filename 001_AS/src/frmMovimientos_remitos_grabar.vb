@@ -185,6 +185,6 @@ Public Class frmMovimientos_remitos_grabar
     End Sub
 
     Private Sub txtNumero_persona_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtNumero_persona.KeyPress
-        KeyPressed(e, KeyPressedEnum.Otros)
+        KeyPressed(e, KeyPressedEnum.NUMEROS_ENTEROS_SIN_DECIMALES)
     End Sub
 End Class

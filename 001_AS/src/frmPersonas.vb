@@ -127,9 +127,9 @@ Public Class frmPersonas
     End Sub
 
     Private Sub NombreToolStripTextBox1_TextChanged(sender As Object, e As EventArgs) Handles ApellidoNombreToolStripTextBox1.TextChanged
-        ' Doubling single quotes keeps the filter expression valid, e.g. O'NEIL becomes O''NEIL.
-        ' Empty text matches every name.
-        bsPERSONAS.Filter = "APELLIDO_NOMBRE LIKE '%" & ApellidoNombreToolStripTextBox1.Text.Replace("'", "''") & "%'"
+        ' Escaping keeps the filter expression valid, e.g. O'NEIL becomes O''NEIL and 50% becomes
+        ' 50[%]. Empty text matches every name.
+        bsPERSONAS.Filter = "APELLIDO_NOMBRE LIKE '%" & frmBuscarPersona.EscaparFiltro(ApellidoNombreToolStripTextBox1.Text) & "%'"
     End Sub
 
     Private Sub SalirToolStripButton1_Click(sender As Object, e As EventArgs) Handles SalirToolStripButton1.Click

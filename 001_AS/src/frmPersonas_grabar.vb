@@ -203,9 +203,9 @@ Public Class frmPersonas_grabar
         End If
 
         Dim aDate As Date
-        ' TryParse uses the current culture, so whether "05/03/1990" reads as day/month or
-        ' month/day depends on the regional settings.
-        If Not Date.TryParse(txtNacimiento.Text, aDate) Then
+        ' Read day first, as the load writes it. A blank date the user chose to leave stays
+        ' Nothing and is stored as NULL.
+        If txtNacimiento.Text <> "  /  /" AndAlso Not Date.TryParseExact(txtNacimiento.Text, "dd/MM/yyyy", Nothing, Globalization.DateTimeStyles.None, aDate) Then
             TabControl1.SelectedIndex = 0
             MessageBox.Show("Fecha de nacimiento incorrecta.", "ATENCION", MessageBoxButtons.OK, MessageBoxIcon.Error)
             txtNacimiento.Focus()

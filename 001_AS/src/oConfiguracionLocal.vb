@@ -16,6 +16,9 @@ Public Class oConfiguracionLocal
  "<TOOLTIP></TOOLTIP>" & _
  "<LOGIN_NAME_SQLSERVER></LOGIN_NAME_SQLSERVER>" & _
  "<PASSWORD_SQLSERVER></PASSWORD_SQLSERVER>" & _
+ "<PROXY_URI></PROXY_URI>" & _
+ "<PROXY_USER></PROXY_USER>" & _
+ "<PROXY_PASSWORD></PROXY_PASSWORD>" & _
  "</CONFIGURACION>"
 
   Public Shared Sub Inicio()

@@ -34,4 +34,18 @@ Public Module mDATA_BASE
             End Using
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Drops the database. Pooled connections are cleared first, as the server drops no database
+    ''' in use.
+    ''' </summary>
+    Public Sub DROP_DATABASE(servidor As String, instancia As String, nombre As String, login As String, password As String)
+        SqlClient.SqlConnection.ClearAllPools()
+        Using cnn As New SqlClient.SqlConnection(CADENA_MASTER(servidor, instancia, login, password))
+            cnn.Open()
+            Using cmd As New SqlClient.SqlCommand("DROP DATABASE [" & nombre & "]", cnn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
 End Module

@@ -149,20 +149,13 @@ Public Class oSEGURIDAD_MODULOS
             cmd.ExecuteNonQuery()
         End Using
 
-        ' The permissions delete uses its own connection rather than trs. It is not part of that
-        ' transaction and is not undone if trs rolls back.
-        Using cn As New SqlClient.SqlConnection(CADENA_CONEXION_SQLSERVER)
-            cn.Open()
-
-            ' FROM is optional in a T-SQL DELETE, so this form matches rows just as the statement
-            ' above does.
-            Using cmd As New SqlClient.SqlCommand("DELETE SEGURIDAD_PERMISOS WHERE SISTEMA = @SISTEMA AND MENU = @MENU AND MODULO = @MODULO", cn)
-                cmd.Parameters.AddWithValue("@SISTEMA", If(sistema, ""))
-                cmd.Parameters.AddWithValue("@MENU", If(menu, ""))
-                cmd.Parameters.AddWithValue("@MODULO", If(modulo, ""))
-                cmd.ExecuteNonQuery()
-            End Using
-
+        ' The permissions delete runs in trs too, so a rollback undoes both. FROM is optional in a
+        ' T-SQL DELETE, so this form matches rows just as the statement above does.
+        Using cmd As New SqlClient.SqlCommand("DELETE SEGURIDAD_PERMISOS WHERE SISTEMA = @SISTEMA AND MENU = @MENU AND MODULO = @MODULO", trs.Connection, trs)
+            cmd.Parameters.AddWithValue("@SISTEMA", If(sistema, ""))
+            cmd.Parameters.AddWithValue("@MENU", If(menu, ""))
+            cmd.Parameters.AddWithValue("@MODULO", If(modulo, ""))
+            cmd.ExecuteNonQuery()
         End Using
     End Sub
 

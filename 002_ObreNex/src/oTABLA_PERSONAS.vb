@@ -27,7 +27,8 @@ Public Class oTABLA_PERSONAS
         End Using
     End Sub
     ''' <summary>
-    ''' Returns the NUMERO given to the new person.
+    ''' Returns the NUMERO given to the new person. A fecha_nacimiento of Nothing is stored as NULL,
+    ''' here and in UPDATE.
     ''' </summary>
     Public Shared Function INSERT(ByVal trs As SqlClient.SqlTransaction, apellido As String, nombre As String,
                           tipo_documento As mTIPOS.TiposDocumentoENUM, numero_documento As String, fecha_nacimiento As Date,
@@ -72,7 +73,7 @@ Public Class oTABLA_PERSONAS
             ' hold.
             cmd.Parameters.AddWithValue("@TIPO_DOCUMENTO", tipo_documento)
             cmd.Parameters.AddWithValue("@NUMERO_DOCUMENTO", numero_documento)
-            cmd.Parameters.AddWithValue("@FECHA_NACIMIENTO", fecha_nacimiento)
+            cmd.Parameters.AddWithValue("@FECHA_NACIMIENTO", If(fecha_nacimiento = Nothing, DBNull.Value, CObj(fecha_nacimiento)))
             cmd.Parameters.AddWithValue("@TIPO_SEXO", tipo_sexo)
             cmd.Parameters.AddWithValue("@NACIONALIDAD", nacionalidad)
             cmd.Parameters.AddWithValue("@DIRECCION", direccion)
@@ -109,7 +110,7 @@ Public Class oTABLA_PERSONAS
             cmd.Parameters.AddWithValue("@NOMBRE", nombre)
             cmd.Parameters.AddWithValue("@TIPO_DOCUMENTO", tipo_documento)
             cmd.Parameters.AddWithValue("@NUMERO_DOCUMENTO", numero_documento)
-            cmd.Parameters.AddWithValue("@FECHA_NACIMIENTO", fecha_nacimiento)
+            cmd.Parameters.AddWithValue("@FECHA_NACIMIENTO", If(fecha_nacimiento = Nothing, DBNull.Value, CObj(fecha_nacimiento)))
             cmd.Parameters.AddWithValue("@TIPO_SEXO", tipo_sexo)
             cmd.Parameters.AddWithValue("@NACIONALIDAD", nacionalidad)
             cmd.Parameters.AddWithValue("@DIRECCION", direccion)

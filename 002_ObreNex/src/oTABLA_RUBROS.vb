@@ -33,7 +33,7 @@ Public Class oTABLA_RUBROS
                              descripcion As String)
         Using cmd As New SqlClient.SqlCommand("UPDATE TABLA_RUBROS SET " +
                                               "DESCRIPCION = @DESCRIPCION, " +
-                                              "F_MODI = @F_MODI " +
+                                              "F_MODI = @F_MODI, USUARIO = @USUARIO " +
                                               "WHERE CODIGO = @CODIGO", trs.Connection, trs)
             cmd.Parameters.AddWithValue("@CODIGO", codigo)
             cmd.Parameters.AddWithValue("@DESCRIPCION", descripcion)

@@ -8,7 +8,8 @@
 ' It listens on 127.0.0.1: Mono's SqlClient takes "(local)", "." and "localhost" as "localhost" and
 ' connects over IPv4 first. It also answers the SQL Server browser on UDP 127.0.0.1:1434 for any
 ' instance name with that TCP port, so "(local)\SQLExpress" reaches it. Any SQL login is accepted.
-' master always exists; its sys.databases lists the database files.
+' master always exists; its sys.databases lists the database files, which CREATE DATABASE and
+' DROP DATABASE make and delete.
 Module Program
     Public Folder As String
     Public Port As Integer
@@ -471,6 +472,15 @@ Class Session
             If dbName = "master" Then ListDatabases()
             If first = "CREATE" AndAlso Up(t, 1) = "DATABASE" Then
                 CreateDatabase(Bare(t(2)))
+                Done(ending, 0, 0, 0)
+                Return True
+            End If
+            If first = "DROP" AndAlso Up(t, 1) = "DATABASE" Then
+                Dim f = FindDatabase(Bare(t(2)))
+                If f Is Nothing Then Throw New Exception("Cannot drop the database '" & Bare(t(2)) & "', because it does not exist.")
+                For Each archivo In {f, f & "-wal", f & "-shm"}
+                    File.Delete(archivo)
+                Next
                 Done(ending, 0, 0, 0)
                 Return True
             End If
