@@ -10,7 +10,7 @@ Public Class frmArchivos_rubros
     Dim bsRubros As New BindingSource
 
 
-    Private Sub frmArchivosItemsVentaM1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmArchivos_rubros_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Only supervisors see when each record was created and changed, and by whom.
         If (oSEGURIDAD_USUARIOS_GRUPOS.EXISTE(mDATOS.USUARIO, "SUPERVISORES")) = True Then

@@ -6,7 +6,7 @@ Public Class frmBase_datos_buscar
     ''' </summary>
     Public cancelado As Boolean = True
 
-    Private Sub frmEmpresas_base_datos_buscar_folder_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmBase_datos_buscar_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         If oConfiguracionLocal.SERVIDOR_SQLSERVER <> "" Then
             txtServidor.Text = oConfiguracionLocal.SERVIDOR_SQLSERVER

@@ -7,7 +7,7 @@ Public Class frmBase_datos_crear
     ''' Stays True unless every step below succeeds; the caller reads it after the form is closed.
     ''' </summary>
     Public cancelado As Boolean = True
-    Private Sub frmEmpresas_base_datos_buscar_folder_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmBase_datos_crear_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The default server name is applied only when no server has been saved before.
         If oConfiguracionLocal.SERVIDOR_SQLSERVER = "" Then
@@ -16,7 +16,7 @@ Public Class frmBase_datos_crear
         End If
     End Sub
 
-    Private Sub cmdAplicar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdIniciar.Click
+    Private Sub cmdIniciar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdIniciar.Click
 
         If txtFolder.Text = "" Then
             MessageBox.Show("Por favor indique la carpeta que alojará la base de datos.", "ATENCION", MessageBoxButtons.OK, MessageBoxIcon.Stop)

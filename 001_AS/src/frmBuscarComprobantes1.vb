@@ -125,15 +125,15 @@ Public Class frmBuscarComprobantes1
     End Sub
 
 
-    Private Sub txtFecha_desde_KeyPress1(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtFecha_desde.KeyPress
+    Private Sub txtFecha_desde_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtFecha_desde.KeyPress
         KeyPressed(e, mTIPOS.KeyPressedEnum.NUMEROS_ENTEROS_SIN_DECIMALES)
     End Sub
 
-    Private Sub txtFecha_hasta_KeyPress1(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtFecha_hasta.KeyPress
+    Private Sub txtFecha_hasta_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtFecha_hasta.KeyPress
         KeyPressed(e, mTIPOS.KeyPressedEnum.NUMEROS_ENTEROS_SIN_DECIMALES)
     End Sub
 
-    Private Sub frmBuscar_compras_factura1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmBuscarComprobantes1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = System.Windows.Forms.Keys.F12 Then
             ' KeyPreview lets the form see F12 first, and it runs the same checks as Aceptar.
             cmdAceptar_Click(sender, e)

@@ -17,7 +17,7 @@ Public Class frmBuscarComprobantes2
         Me.Close()
     End Sub
 
-    Private Sub frmBuscar_compras_factura2_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmBuscarComprobantes2_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Windows.Forms.Keys.F12 Then
             Call cmdAceptar_Click(sender, e)
         End If

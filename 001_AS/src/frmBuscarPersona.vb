@@ -14,7 +14,7 @@ Public Class frmBuscarPersona
     ''' <summary>
     ''' KeyPreview lets F12 and F3 work whichever control has focus.
     ''' </summary>
-    Private Sub frmBuscarPersonas_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmBuscarPersona_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.F12
                 cmdAceptar_Click(sender, e)
@@ -23,7 +23,7 @@ Public Class frmBuscarPersona
         End Select
     End Sub
 
-    Private Sub frmBuscarPersonas_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmBuscarPersona_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim Cadena As String = "SELECT 
                            TABLA_PERSONAS.*, 
                            APELLIDO + ', ' + NOMBRE AS APELLIDO_NOMBRE,

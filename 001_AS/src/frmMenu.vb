@@ -29,7 +29,7 @@ Public Class frmMenu
         End With
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ArchivosRubrosToolStripMenuItem1.Click
+    Private Sub ArchivosRubrosToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ArchivosRubrosToolStripMenuItem1.Click
         With frmArchivos_rubros
             .MdiParent = Me
             .Show()

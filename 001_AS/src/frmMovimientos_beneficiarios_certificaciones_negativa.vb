@@ -11,7 +11,7 @@ Public Class frmMovimientos_beneficiarios_certificaciones_negativa
     Private dtRegistros As New DataTable
     Private bsRegistros As New BindingSource
 
-    Private Sub frmMovimientos_beneficiarios_beneficios_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmMovimientos_beneficiarios_certificaciones_negativa_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Using da_datos As New SqlDataAdapter(oTABLA_PERSONAS_CERTIFICACIONES_NEGATIVA.SQL & " WHERE NUMERO = @NUMERO",
                                          mDATOS.CADENA_CONEXION_SQLSERVER(Integer.MinValue))
@@ -182,7 +182,7 @@ Public Class frmMovimientos_beneficiarios_certificaciones_negativa
 
     End Sub
 
-    Private Sub frmMovimientos_beneficiarios_beneficios_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmMovimientos_beneficiarios_certificaciones_negativa_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
             ' KeyPreview lets the form see Escape before the grid, so Escape closes the form the
             ' same way the Salir button does.

@@ -87,11 +87,11 @@ Public Class frmMovimientos_remitos_grabar
         End If
     End Sub
 
-    Private Sub txtFecha_pago_GotFocus(sender As Object, e As EventArgs) Handles txtFecha.GotFocus
+    Private Sub txtFecha_GotFocus(sender As Object, e As EventArgs) Handles txtFecha.GotFocus
         txtFecha.SelectAll()
     End Sub
 
-    Private Sub txtFecha_pago_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtFecha.KeyPress
+    Private Sub txtFecha_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtFecha.KeyPress
         KeyPressed(e, KeyPressedEnum.Otros)
     End Sub
 
@@ -99,7 +99,7 @@ Public Class frmMovimientos_remitos_grabar
         KeyPressed(e, KeyPressedEnum.Otros)
     End Sub
 
-    Private Sub txtTipo_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtCodigo_rubro.KeyPress
+    Private Sub txtCodigo_rubro_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtCodigo_rubro.KeyPress
         KeyPressed(e, KeyPressedEnum.NUMEROS_ENTEROS_SIN_DECIMALES)
     End Sub
 

@@ -17,7 +17,7 @@ Public Class frmPersonas
         NombreToolStripStatusLabel1.Text = oPARAMETROS.SELECT_NOMBRE_LOCALIDAD()
 
     End Sub
-    Private Sub frmArchivosInhumados1_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPersonas_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         Me.Top = 0
         Me.Left = 0
         ' Connection parameters are set here, before any query; every other handler opens
@@ -126,7 +126,7 @@ Public Class frmPersonas
         MessageBox.Show("El registro ha sido eliminado.", "ATENCION", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
-    Private Sub NombreToolStripTextBox1_TextChanged(sender As Object, e As EventArgs) Handles ApellidoNombreToolStripTextBox1.TextChanged
+    Private Sub ApellidoNombreToolStripTextBox1_TextChanged(sender As Object, e As EventArgs) Handles ApellidoNombreToolStripTextBox1.TextChanged
         ' Escaping keeps the filter expression valid, e.g. O'NEIL becomes O''NEIL and 50% becomes
         ' 50[%]. Empty text matches every name.
         bsPERSONAS.Filter = "APELLIDO_NOMBRE LIKE '%" & frmBuscarPersona.EscaparFiltro(ApellidoNombreToolStripTextBox1.Text) & "%'"

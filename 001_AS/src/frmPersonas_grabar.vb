@@ -72,7 +72,7 @@ Public Class frmPersonas_grabar
     ''' PARAMETRO_NUMERO must be set before the form is shown. If it is nonzero, the form loads that
     ''' NUMERO for editing and expects a matching row. If it is zero, the form starts a new record.
     ''' </summary>
-    Private Sub frmArchivosInhumados_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmPersonas_grabar_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         If PARAMETRO_NUMERO <> 0 Then
             Using aConexion As New SqlClient.SqlConnection(CADENA_CONEXION_SQLSERVER(Integer.MinValue))
                 aConexion.Open()
@@ -115,7 +115,7 @@ Public Class frmPersonas_grabar
         End If
     End Sub
 
-    Private Sub frmArchivosInhumados_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmPersonas_grabar_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F12 Then
             ' F12 reaches this handler from any control only because KeyPreview is True in the
             ' designer.
