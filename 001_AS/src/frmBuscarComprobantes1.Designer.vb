@@ -31,7 +31,7 @@ Partial Class frmBuscarComprobantes1
         Me.cmdAceptar = New System.Windows.Forms.Button()
         Me.txtFecha_hasta = New System.Windows.Forms.MaskedTextBox()
         Me.txtFecha_desde = New System.Windows.Forms.MaskedTextBox()
-        Me.cmdBuscarProveedor = New System.Windows.Forms.Button()
+        Me.cmdBuscarPersona = New System.Windows.Forms.Button()
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         Me.Label13 = New System.Windows.Forms.Label()
         Me.Label16 = New System.Windows.Forms.Label()
@@ -49,7 +49,7 @@ Partial Class frmBuscarComprobantes1
         'txtNumero
         '
         Me.txtNumero.Location = New System.Drawing.Point(164, 220)
-        Me.txtNumero.Name = "txtNumero2"
+        Me.txtNumero.Name = "txtNumero"
         Me.txtNumero.Size = New System.Drawing.Size(376, 20)
         Me.txtNumero.TabIndex = 9
         '
@@ -121,20 +121,20 @@ Partial Class frmBuscarComprobantes1
         Me.txtFecha_desde.Size = New System.Drawing.Size(78, 20)
         Me.txtFecha_desde.TabIndex = 5
         '
-        'cmdBuscarProveedor
+        'cmdBuscarPersona
         '
-        Me.cmdBuscarProveedor.BackColor = System.Drawing.Color.Transparent
-        Me.cmdBuscarProveedor.BackgroundImage = CType(resources.GetObject("cmdBuscarProveedor.BackgroundImage"), System.Drawing.Image)
-        Me.cmdBuscarProveedor.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.cmdBuscarProveedor.FlatAppearance.BorderSize = 0
-        Me.cmdBuscarProveedor.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.cmdBuscarProveedor.ImageKey = "(ninguno)"
-        Me.cmdBuscarProveedor.Location = New System.Drawing.Point(251, 68)
-        Me.cmdBuscarProveedor.Name = "cmdBuscarProveedor"
-        Me.cmdBuscarProveedor.Size = New System.Drawing.Size(20, 18)
-        Me.cmdBuscarProveedor.TabIndex = 10104
-        Me.cmdBuscarProveedor.TabStop = False
-        Me.cmdBuscarProveedor.UseVisualStyleBackColor = False
+        Me.cmdBuscarPersona.BackColor = System.Drawing.Color.Transparent
+        Me.cmdBuscarPersona.BackgroundImage = CType(resources.GetObject("cmdBuscarPersona.BackgroundImage"), System.Drawing.Image)
+        Me.cmdBuscarPersona.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.cmdBuscarPersona.FlatAppearance.BorderSize = 0
+        Me.cmdBuscarPersona.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.cmdBuscarPersona.ImageKey = "(ninguno)"
+        Me.cmdBuscarPersona.Location = New System.Drawing.Point(251, 68)
+        Me.cmdBuscarPersona.Name = "cmdBuscarPersona"
+        Me.cmdBuscarPersona.Size = New System.Drawing.Size(20, 18)
+        Me.cmdBuscarPersona.TabIndex = 10104
+        Me.cmdBuscarPersona.TabStop = False
+        Me.cmdBuscarPersona.UseVisualStyleBackColor = False
         '
         'OpenFileDialog1
         '
@@ -263,7 +263,7 @@ Partial Class frmBuscarComprobantes1
         Me.Controls.Add(Me.Label25)
         Me.Controls.Add(Me.Label16)
         Me.Controls.Add(Me.txtCodigo_rubro)
-        Me.Controls.Add(Me.cmdBuscarProveedor)
+        Me.Controls.Add(Me.cmdBuscarPersona)
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.Label13)
         Me.Controls.Add(Me.txtFecha_desde)
@@ -272,7 +272,7 @@ Partial Class frmBuscarComprobantes1
         Me.Controls.Add(Me.txtNumero_documento)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.KeyPreview = True
-        Me.Name = "frmLI_Buscar_compras_factura1"
+        Me.Name = "frmBuscarComprobantes1"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Buscar comprobante de compra"
         Me.Panel1.ResumeLayout(False)
@@ -281,7 +281,7 @@ Partial Class frmBuscarComprobantes1
 
     End Sub
     Friend WithEvents txtNumero As System.Windows.Forms.TextBox
-    Friend WithEvents cmdBuscarProveedor As System.Windows.Forms.Button
+    Friend WithEvents cmdBuscarPersona As System.Windows.Forms.Button
     Friend WithEvents txtNumero_documento As System.Windows.Forms.TextBox
     Friend WithEvents txtCodigo_rubro As System.Windows.Forms.ComboBox
     Friend WithEvents Panel1 As System.Windows.Forms.Panel

@@ -111,11 +111,11 @@ Public Class frmBuscarComprobantes1
         Me.Close()
     End Sub
 
-    Private Sub cmdBuscarProveedor_Click(sender As Object, e As EventArgs) Handles cmdBuscarProveedor.Click
-        Dim PROVEEDOR_CLI_ID As Integer = oBuscarPersona.Buscar()
+    Private Sub cmdBuscarPersona_Click(sender As Object, e As EventArgs) Handles cmdBuscarPersona.Click
+        Dim numero_persona As Integer = oBuscarPersona.Buscar()
         ' Zero means no person was picked, so the document number is left as it was.
-        If PROVEEDOR_CLI_ID <> 0 Then
-            Me.txtNumero_documento.Text = oTABLA_PERSONAS.SELECT_NUMERO_DOCUMENTO(PROVEEDOR_CLI_ID)
+        If numero_persona <> 0 Then
+            Me.txtNumero_documento.Text = oTABLA_PERSONAS.SELECT_NUMERO_DOCUMENTO(numero_persona)
         End If
     End Sub
 

@@ -35,7 +35,7 @@ Partial Class frmBuscarComprobantes2
         Me.dgcRegistro = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.dgcFecha = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.dgcNumero2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.dgcTipo_comprobante = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.dgcCodigo_rubro = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.dgcNombre = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.dgcNumero_documento = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.dgcDescripcion = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -62,7 +62,7 @@ Partial Class frmBuscarComprobantes2
         DataGridViewCellStyle1.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.dg.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle1
         Me.dg.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dg.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.dgcRegistro, Me.dgcFecha, Me.dgcNumero2, Me.dgcTipo_comprobante, Me.dgcNombre, Me.dgcNumero_documento, Me.dgcDescripcion, Me.Column1})
+        Me.dg.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.dgcRegistro, Me.dgcFecha, Me.dgcNumero2, Me.dgcCodigo_rubro, Me.dgcNombre, Me.dgcNumero_documento, Me.dgcDescripcion, Me.Column1})
         DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -153,13 +153,13 @@ Partial Class frmBuscarComprobantes2
         Me.dgcNumero2.ReadOnly = True
         Me.dgcNumero2.Width = 80
         '
-        'dgcTipo_comprobante
+        'dgcCodigo_rubro
         '
-        Me.dgcTipo_comprobante.DataPropertyName = "CODIGO RUBRO"
-        Me.dgcTipo_comprobante.HeaderText = "CODIGO RUBRO"
-        Me.dgcTipo_comprobante.Name = "dgcTipo_comprobante"
-        Me.dgcTipo_comprobante.ReadOnly = True
-        Me.dgcTipo_comprobante.Width = 150
+        Me.dgcCodigo_rubro.DataPropertyName = "CODIGO RUBRO"
+        Me.dgcCodigo_rubro.HeaderText = "CODIGO RUBRO"
+        Me.dgcCodigo_rubro.Name = "dgcCodigo_rubro"
+        Me.dgcCodigo_rubro.ReadOnly = True
+        Me.dgcCodigo_rubro.Width = 150
         '
         'dgcNombre
         '
@@ -222,7 +222,7 @@ Partial Class frmBuscarComprobantes2
     Friend WithEvents dgcRegistro As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents dgcFecha As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents dgcNumero2 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents dgcTipo_comprobante As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dgcCodigo_rubro As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents dgcNombre As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents dgcNumero_documento As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents dgcDescripcion As System.Windows.Forms.DataGridViewTextBoxColumn

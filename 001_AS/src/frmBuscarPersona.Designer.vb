@@ -38,7 +38,7 @@ Partial Class frmBuscarPersona
         Me.dgcNumero = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.dgcNombre = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.dgcTipo_documento = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.dgcCuil = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.dgcNumero_documento = New System.Windows.Forms.DataGridViewTextBoxColumn()
         CType(Me.dg, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.StatusStrip1.SuspendLayout()
         Me.Panel1.SuspendLayout()
@@ -54,7 +54,7 @@ Partial Class frmBuscarPersona
         Me.dg.BackgroundColor = System.Drawing.Color.White
         Me.dg.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.dg.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dg.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.dgcNumero, Me.dgcNombre, Me.dgcTipo_documento, Me.dgcCuil})
+        Me.dg.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.dgcNumero, Me.dgcNombre, Me.dgcTipo_documento, Me.dgcNumero_documento})
         Me.dg.Location = New System.Drawing.Point(0, 116)
         Me.dg.MultiSelect = False
         Me.dg.Name = "dg"
@@ -209,14 +209,14 @@ Partial Class frmBuscarPersona
         Me.dgcTipo_documento.ReadOnly = True
         Me.dgcTipo_documento.Width = 130
         '
-        'dgcCuil
+        'dgcNumero_documento
         '
-        Me.dgcCuil.DataPropertyName = "NUMERO_DOCUMENTO"
-        Me.dgcCuil.FillWeight = 130.0!
-        Me.dgcCuil.HeaderText = "Nº DE DOCUMENTO"
-        Me.dgcCuil.Name = "dgcCuil"
-        Me.dgcCuil.ReadOnly = True
-        Me.dgcCuil.Width = 160
+        Me.dgcNumero_documento.DataPropertyName = "NUMERO_DOCUMENTO"
+        Me.dgcNumero_documento.FillWeight = 130.0!
+        Me.dgcNumero_documento.HeaderText = "Nº DE DOCUMENTO"
+        Me.dgcNumero_documento.Name = "dgcNumero_documento"
+        Me.dgcNumero_documento.ReadOnly = True
+        Me.dgcNumero_documento.Width = 160
         '
         'frmBuscarPersona
         '
@@ -264,5 +264,5 @@ Partial Class frmBuscarPersona
     Friend WithEvents dgcNumero As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents dgcNombre As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents dgcTipo_documento As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents dgcCuil As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dgcNumero_documento As System.Windows.Forms.DataGridViewTextBoxColumn
 End Class

@@ -55,7 +55,7 @@ Partial Class frmMovimientos_remitos
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.SalirToolStripButton = New System.Windows.Forms.ToolStripButton()
         Me.dgcRegistro = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.dgcFecha_pago = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.dgcFecha = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Column1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Column6 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Column2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -85,7 +85,7 @@ Partial Class frmMovimientos_remitos
         DataGridViewCellStyle1.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.dg.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle1
         Me.dg.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dg.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.dgcRegistro, Me.dgcFecha_pago, Me.Column1, Me.Column6, Me.Column2, Me.Column3, Me.Column5, Me.Column4})
+        Me.dg.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.dgcRegistro, Me.dgcFecha, Me.Column1, Me.Column6, Me.Column2, Me.Column3, Me.Column5, Me.Column4})
         Me.dg.Location = New System.Drawing.Point(0, 65)
         Me.dg.Name = "dg"
         Me.dg.ReadOnly = True
@@ -287,14 +287,14 @@ Partial Class frmMovimientos_remitos
         Me.dgcRegistro.ReadOnly = True
         Me.dgcRegistro.Width = 80
         '
-        'dgcFecha_pago
+        'dgcFecha
         '
-        Me.dgcFecha_pago.DataPropertyName = "FECHA"
+        Me.dgcFecha.DataPropertyName = "FECHA"
         DataGridViewCellStyle3.Format = "dd/MM/yyyy"
-        Me.dgcFecha_pago.DefaultCellStyle = DataGridViewCellStyle3
-        Me.dgcFecha_pago.HeaderText = "FECHA"
-        Me.dgcFecha_pago.Name = "dgcFecha_pago"
-        Me.dgcFecha_pago.ReadOnly = True
+        Me.dgcFecha.DefaultCellStyle = DataGridViewCellStyle3
+        Me.dgcFecha.HeaderText = "FECHA"
+        Me.dgcFecha.Name = "dgcFecha"
+        Me.dgcFecha.ReadOnly = True
         '
         'Column1
         '
@@ -398,7 +398,7 @@ Partial Class frmMovimientos_remitos
     Friend WithEvents RegistrosToolStripStatusLabel3 As ToolStripStatusLabel
     Friend WithEvents ToolStripStatusLabel4 As ToolStripStatusLabel
     Friend WithEvents dgcRegistro As DataGridViewTextBoxColumn
-    Friend WithEvents dgcFecha_pago As DataGridViewTextBoxColumn
+    Friend WithEvents dgcFecha As DataGridViewTextBoxColumn
     Friend WithEvents Column1 As DataGridViewTextBoxColumn
     Friend WithEvents Column6 As DataGridViewTextBoxColumn
     Friend WithEvents Column2 As DataGridViewTextBoxColumn

@@ -48,7 +48,7 @@ Partial Class frmPersonas
         Me.dgcNacimiento = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.dgcNumero_documento = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.dgcNacionalidad = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.dgcRpp_numero = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.dgcDireccion = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.dgcObservaciones = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.StatusStrip1.SuspendLayout()
         CType(Me.dg, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -118,7 +118,7 @@ Partial Class frmPersonas
         DataGridViewCellStyle7.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.dg.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle7
         Me.dg.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dg.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.dgcNumero, Me.Column1, Me.dgcNacimiento, Me.dgcNumero_documento, Me.dgcNacionalidad, Me.dgcRpp_numero, Me.dgcObservaciones})
+        Me.dg.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.dgcNumero, Me.Column1, Me.dgcNacimiento, Me.dgcNumero_documento, Me.dgcNacionalidad, Me.dgcDireccion, Me.dgcObservaciones})
         Me.dg.Location = New System.Drawing.Point(0, 66)
         Me.dg.MultiSelect = False
         Me.dg.Name = "dg"
@@ -258,13 +258,13 @@ Partial Class frmPersonas
         Me.dgcNacionalidad.ReadOnly = True
         Me.dgcNacionalidad.Width = 150
         '
-        'dgcRpp_numero
+        'dgcDireccion
         '
-        Me.dgcRpp_numero.DataPropertyName = "DIRECCION"
-        Me.dgcRpp_numero.HeaderText = "DIRECCION"
-        Me.dgcRpp_numero.Name = "dgcRpp_numero"
-        Me.dgcRpp_numero.ReadOnly = True
-        Me.dgcRpp_numero.Width = 200
+        Me.dgcDireccion.DataPropertyName = "DIRECCION"
+        Me.dgcDireccion.HeaderText = "DIRECCION"
+        Me.dgcDireccion.Name = "dgcDireccion"
+        Me.dgcDireccion.ReadOnly = True
+        Me.dgcDireccion.Width = 200
         '
         'dgcObservaciones
         '
@@ -321,6 +321,6 @@ Partial Class frmPersonas
     Friend WithEvents dgcNacimiento As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents dgcNumero_documento As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents dgcNacionalidad As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents dgcRpp_numero As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dgcDireccion As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents dgcObservaciones As System.Windows.Forms.DataGridViewTextBoxColumn
 End Class
