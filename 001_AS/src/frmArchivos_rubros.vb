@@ -135,9 +135,9 @@ Public Class frmArchivos_rubros
             cnn.Open()
             Using cmd As New SqlCommand("SELECT COUNT(*) FROM COMPROBANTES WHERE CODIGO_RUBRO = @CODIGO", cnn)
                 cmd.Parameters.AddWithValue("@CODIGO", dg.CurrentRow.Cells("dgcCodigo").Value.ToString)
-                Dim id As Integer = CInt(cmd.ExecuteScalar)
+                Dim cantidad As Integer = CInt(cmd.ExecuteScalar)
                 ' A category still used by any voucher cannot be deleted.
-                If id > 0 Then
+                If cantidad > 0 Then
                     MessageBox.Show("No se puede borrar el registro porque hay registros de ITEMS relacionados.", "ATENCION", MessageBoxButtons.OK, MessageBoxIcon.Stop)
                     Exit Sub
                 End If

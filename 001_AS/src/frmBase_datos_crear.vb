@@ -143,12 +143,12 @@ Public Class frmBase_datos_crear
     End Sub
 
     Private Sub cmdBuscarFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBuscarFolder.Click
-        Dim FileDialogText As New FolderBrowserDialog
-        FileDialogText.SelectedPath = "C:\"
+        Dim FolderDialog As New FolderBrowserDialog
+        FolderDialog.SelectedPath = "C:\"
         ' Any result other than Cancel is taken as a chosen folder.
-        If (FileDialogText.ShowDialog() <> Windows.Forms.DialogResult.Cancel) Then
-            Me.txtFolder.Text = FileDialogText.SelectedPath
+        If (FolderDialog.ShowDialog() <> Windows.Forms.DialogResult.Cancel) Then
+            Me.txtFolder.Text = FolderDialog.SelectedPath
         End If
-        FileDialogText.Dispose()
+        FolderDialog.Dispose()
     End Sub
 End Class

@@ -265,7 +265,7 @@ Public Class frmMovimientos_remitos
                                 Date.Today.Month,
                                 Date.Today.Day - Date.Today.DayOfWeek)
 
-            Dim fhS = Format(fd, "yyyyMMdd")
+            Dim fdS = Format(fd, "yyyyMMdd")
 
 
             Dim ff = DateSerial(Date.Today.Year,
@@ -274,7 +274,7 @@ Public Class frmMovimientos_remitos
 
             Dim ffS = Format(ff, "yyyyMMdd")
 
-            Dim s = SQL & " WHERE COMPROBANTES.FECHA >= '" & fhS & "' AND FECHA <= '" & ffS & "' ORDER BY COMPROBANTES.FECHA, COMPROBANTES.REGISTRO"
+            Dim s = SQL & " WHERE COMPROBANTES.FECHA >= '" & fdS & "' AND FECHA <= '" & ffS & "' ORDER BY COMPROBANTES.FECHA, COMPROBANTES.REGISTRO"
 
             Using da As New SqlDataAdapter(s, cnx)
 

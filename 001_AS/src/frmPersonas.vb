@@ -108,8 +108,8 @@ Public Class frmPersonas
             Exit Sub
         End If
         ' The default button is No, so pressing Enter does not delete.
-        Dim blnRespuesta As MsgBoxResult = MessageBox.Show("Está seguro que desea borrar el registro?", "ATENCION", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
-        If blnRespuesta = DialogResult.No Then
+        Dim respuesta As DialogResult = MessageBox.Show("Está seguro que desea borrar el registro?", "ATENCION", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
+        If respuesta = DialogResult.No Then
             Exit Sub
         End If
         NUMERO = dg.CurrentRow.Cells("dgcNumero").Value

@@ -147,11 +147,11 @@ Public Class oCOMPROBANTES
     ''' Counts rows whose REGISTRO equals the argument, so the result is 0 or 1. It uses its own
     ''' connection, outside any caller's transaction.
     ''' </summary>
-    Public Shared Function SELECT_COUNT(ByVal numero_legajo As Integer) As Integer
+    Public Shared Function SELECT_COUNT(ByVal registro As Integer) As Integer
         Using cn As New SqlClient.SqlConnection(mDATOS.CADENA_CONEXION_SQLSERVER(Integer.MinValue))
             cn.Open()
             Using cmd As New SqlClient.SqlCommand("SELECT COUNT(*) FROM COMPROBANTES WHERE REGISTRO = @REGISTRO", cn)
-                cmd.Parameters.AddWithValue("@REGISTRO", numero_legajo)
+                cmd.Parameters.AddWithValue("@REGISTRO", registro)
                 Return cmd.ExecuteScalar
             End Using
         End Using
