@@ -4,8 +4,8 @@ Imports ObreNex.mTIPOS
 Imports ObreNex
 
 ''' <summary>
-''' Entry or edit dialog for one beneficiary. It hides instead of closing, so the caller can still
-''' read CANCELADO and PARAMETRO_NUMERO once ShowDialog returns.
+''' Entry or edit dialog for one beneficiary. A modal form is not disposed on Close, so the caller
+''' can still read CANCELADO and PARAMETRO_NUMERO once ShowDialog returns.
 ''' </summary>
 Public Class frmPersonas_grabar
     ''Esta variable publica la utilizan tnato nosotros para indicar que no se ha modificado ningun dato en el formulario
@@ -170,9 +170,8 @@ Public Class frmPersonas_grabar
             txtTipo_documento.Focus()
             Exit Sub
         Else
-            ' Type 99 is the only type allowed to leave the document number blank, matching the NN
-            ' case named in the message.
-            If CShort(txtTipo_documento.SelectedValue) <> 99 And txtNumero_documento.Text = "" Then
+            ' NN is the only type allowed to leave the document number blank, as the message says.
+            If CShort(txtTipo_documento.SelectedValue) <> TiposDocumentoENUM.NN And txtNumero_documento.Text = "" Then
                 TabControl1.SelectedIndex = 0
                 MessageBox.Show("Número de documento invádido." & vbCrLf & vbCrLf & _
                                 "La única forma de dejar en blanco esta casilla es con el tipo de documento NN.", "ATENCION", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -289,7 +288,7 @@ Public Class frmPersonas_grabar
         KeyPressed(e, KeyPressedEnum.Otros)
     End Sub
 
-    Private Sub CargaNacionaldiades()
+    Private Sub CargaNacionalidades()
         txtNacionalidad.Items.Clear()
         txtNacionalidad.Items.Add("")
 
