@@ -2,14 +2,11 @@ Imports Melrilia_Encripta_Lib.Module1
 
 Public Class oSEGURIDAD_USUARIOS
     Public Shared Sub CREATE(trs As SqlClient.SqlTransaction)
-        Using cnn As New SqlClient.SqlConnection(CADENA_CONEXION_SQLSERVER(Integer.MinValue))
-            cnn.Open()
-            Dim sql As String = "CREATE TABLE SEGURIDAD_USUARIOS " +
-            "(USUARIO NVARCHAR(20), CONTRASENIA NVARCHAR(50), NOMBRE NVARCHAR(50), PROTEGIDO BIT, " +
-            "CONSTRAINT SEGURIDAD_USUARIOSPrimaryKey PRIMARY KEY (USUARIO))"
-            Using cmd As New SqlClient.SqlCommand(sql, trs.Connection, trs)
-                cmd.ExecuteNonQuery()
-            End Using
+        Dim sql As String = "CREATE TABLE SEGURIDAD_USUARIOS " +
+        "(USUARIO NVARCHAR(20), CONTRASENIA NVARCHAR(50), NOMBRE NVARCHAR(50), PROTEGIDO BIT, " +
+        "CONSTRAINT SEGURIDAD_USUARIOSPrimaryKey PRIMARY KEY (USUARIO))"
+        Using cmd As New SqlClient.SqlCommand(sql, trs.Connection, trs)
+            cmd.ExecuteNonQuery()
         End Using
         INICIALIZA_SEGURIDAD_USUARIOS(trs)
     End Sub
