@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # Builds everything, starts the SQL Server stand-in and a virtual display, and runs the tests
-# under Mono. The last line reads "N passed, N failed".
+# under Mono. The last line reads "N passed, N failed, N skipped".
 set -eu
 cd "$(dirname "$0")"
 dotnet build AS.slnx -nologo -v q

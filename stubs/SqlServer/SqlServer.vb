@@ -76,7 +76,7 @@ Class Session
     Private dbName As String
     ''' <summary>Descriptor of the open transaction, 0 when none.</summary>
     Private tran As Long
-    Private o As MemoryStream
+    Private response As MemoryStream
     ' Of the statement being run: its parameters, the tables of the database and their declared
     ' column types, and the tables the statement names.
     Private prms As Dictionary(Of String, Object)
@@ -96,7 +96,7 @@ Class Session
                 Dim type As Byte, status As Byte
                 Dim m = Receive(type, status)
                 If m Is Nothing Then Exit Do
-                o = New MemoryStream
+                response = New MemoryStream
                 Select Case type
                     Case &H12
                         ' PRELOGIN: VERSION 15.0.2000, ENCRYPTION NOT_SUP, INSTOPT 0, MARS off.
@@ -161,10 +161,10 @@ Class Session
     End Function
 
     ''' <summary>
-    ''' Sends the response built in o as tabular result packets of the agreed size.
+    ''' Sends the response as tabular result packets of the agreed size.
     ''' </summary>
     Sub Send()
-        Dim data = o.ToArray()
+        Dim data = response.ToArray()
         Dim pos = 0, id = 1
         Do
             Dim n = Math.Min(packetSize - 8, data.Length - pos)
@@ -181,7 +181,7 @@ Class Session
     End Sub
 
     Sub W(ParamArray b As Byte())
-        o.Write(b, 0, b.Length)
+        response.Write(b, 0, b.Length)
     End Sub
 
     Sub U16(v As Integer)
@@ -478,8 +478,8 @@ Class Session
             If first = "DROP" AndAlso Up(t, 1) = "DATABASE" Then
                 Dim f = FindDatabase(Bare(t(2)))
                 If f Is Nothing Then Throw New Exception("Cannot drop the database '" & Bare(t(2)) & "', because it does not exist.")
-                For Each archivo In {f, f & "-wal", f & "-shm"}
-                    File.Delete(archivo)
+                For Each dbFile In {f, f & "-wal", f & "-shm"}
+                    File.Delete(dbFile)
                 Next
                 Done(ending, 0, 0, 0)
                 Return True
@@ -628,7 +628,7 @@ Class Session
                 Select Case kinds(i)
                     Case &H26
                         W(CByte(sizes(i)))
-                        o.Write(BitConverter.GetBytes(Convert.ToInt64(v)), 0, sizes(i))
+                        response.Write(BitConverter.GetBytes(Convert.ToInt64(v)), 0, sizes(i))
                     Case &H68
                         W(1, If(Convert.ToBoolean(v), 1, 0))
                     Case &H6D
