@@ -5,7 +5,7 @@ Imports System.Data.SqlClient
 Public Class frmMovimientos_beneficiarios_certificaciones_negativa
 
     ' Parámetros de entrada:
-    ' Number of the record:
+    ' Number of the beneficiary:
     Public PARAMETRO_NUMERO As Integer
 
     Private dtRegistros As New DataTable
@@ -52,7 +52,7 @@ Public Class frmMovimientos_beneficiarios_certificaciones_negativa
 
                     oTABLA_PERSONAS_CERTIFICACIONES_NEGATIVA.INSERT(tra, PARAMETRO_NUMERO, DateTime.Parse(.txtFecha.Text), .txtObservaciones.Text)
 
-                    ' The commit comes before the re-read. If UPDATE or INSERT throws, the
+                    ' The commit comes before the re-read. If INSERT throws, the
                     ' transaction is never committed, and closing the connection rolls it back.
                     tra.Commit()
 
