@@ -11,7 +11,6 @@ Public Class Base
 
     Public Shared Sub Preparar()
         If lista Then Return
-        lista = True
         ' The office's own regional settings: dates are typed day first.
         Globalization.CultureInfo.DefaultThreadCurrentCulture = New Globalization.CultureInfo("es-AR")
         Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.DefaultThreadCurrentCulture
@@ -25,6 +24,7 @@ Public Class Base
         oConfiguracionLocal.Grabar()
         mDATOS.ParametrosConexionBaseDatos(SERVIDOR, INSTANCIA, LOGIN, "")
         mDATOS.USUARIO = "SUPERVISOR"
+        lista = True
     End Sub
 
     ''' <summary>
