@@ -114,7 +114,7 @@ Public Class frmMovimientos_beneficiarios_certificaciones_negativa
 
                     tra.Commit()
 
-                    ' Removing the current grid row deletes its bound row. AcceptChanges then
+                    ' The current grid row's bound row is deleted. AcceptChanges then
                     ' drops it from dtRegistros, so the reloaded row can be imported even if the
                     ' date is unchanged.
                     CType(dg.CurrentRow.DataBoundItem, DataRowView).Delete()
